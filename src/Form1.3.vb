@@ -16,6 +16,148 @@ Partial Public Class Form1
     '  Camera Routines
     '
 
+    Private Sub connectBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles connectBtn.Click
+        Try
+            numberOfCameras = SxSDKAccess.sxOpen(camHandles)
+            If numberOfCameras < 1 Then
+                MessageBox.Show("Check camera connections", "SkyEye Capture", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
+
+            selectedCamera = 0
+            camindex = selectedCamera
+            cameraInfo(selectedCamera) = SxSDKAccess.sxGetCameraInfo(camHandles(selectedCamera))
+            CameraConnected = True
+
+            CameraStatusLabel.Font = Control.DefaultFont
+            CameraStatusLabel.ForeColor = Color.Blue
+            CameraStatusLabel.Text = "Connected"
+            txtbxCameraInfo.Text = "Camera:          " & cameraInfo(selectedCamera).model & vbCrLf & _
+                                   "Cameras found:  " & numberOfCameras & vbCrLf & _
+                                   "Image Width=  " & cameraInfo(selectedCamera).imageWidth & " pixels" & vbCrLf & _
+                                   "Image Height= " & cameraInfo(selectedCamera).imageHeight & " pixels"
+
+        Catch ex As Exception
+            MessageBox.Show("Check camera connections", "SkyEye Capture", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            ErrorMessage = ex.ToString & " Form1 connectBtn_Click"
+            WriteErrorMessage()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Start and Stop in turn. Always On exposes at once and keeps going; Sentinel Mode exposes
+    ''' and lets GetImageBrightness judge each frame, with DarknessCheckTimer checking the sky.
+    ''' </summary>
+    Private Sub Startbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Startbtn.Click
+        Try
+            If StopExposure <> 1 Then
+                Startbtn.Text = "Stop"
+                StopExposure = 1
+                SentinelADU = NumUpDnSentinel.Value
+                If MovieOn Then MovieStart()
+
+                If DaynightCheckbox.Checked = True Then
+                    DarkEnough = True
+                    DaylightStop = False
+                Else
+                    DarknessCheckTimer.Interval = 60000
+                    DarknessCheckTimer.Enabled = True
+                End If
+                StartExposure()
+
+            Else
+                Startbtn.Text = "Start"
+                StopExposure = 2
+                timerExp.Enabled = False
+                ExposureTimeDelay.Enabled = False
+                ExposureProgressTimer.Stop()
+                ExposureProgressBar.Value = 0
+                DarknessCheckTimer.Enabled = False
+                TimerMovieProcess.Enabled = False
+                abortExposure = True
+
+                CameraStatusLabel.Font = Control.DefaultFont
+                CameraStatusLabel.ForeColor = Color.Blue
+                CameraStatusLabel.Text = "Idle"
+            End If
+
+        Catch ex As Exception
+            ErrorMessage = ex.ToString & " Form1 Startbtn_Click"
+            WriteErrorMessage()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Begins the next exposure, after the exposure delay when one is set. Does nothing after Stop
+    ''' or while an exposure or its delay is under way.
+    ''' </summary>
+    Public Sub StartExposure()
+        If StopExposure = 2 Or ExposureTimeDelay.Enabled Or timerExp.Enabled Or BackgroundWorker1.IsBusy Or BackgroundWorker4.IsBusy Then Exit Sub
+
+        If DelayNumericUpDown.Value > 0 Then
+            ExposureTimeDelay.Interval = DelayNumericUpDown.Value * 1000
+            ExposureTimeDelay.Enabled = True
+        Else
+            ExposureTimeDelay_Tick(ExposureTimeDelay, EventArgs.Empty)
+        End If
+    End Sub
+
+    Private Sub ExposureTimeDelay_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExposureTimeDelay.Tick
+        Try
+            ExposureTimeDelay.Enabled = False
+
+            ExposureUpDown = ExposureNumericUpDown.Value
+            Start_Exposure_Value = ExposureNumericUpDown.Value
+            Image_Start_Date = Format(Now, "MM/dd/yyyy")
+            Image_Start_Time = Format(Now, "HH:mm:ss")
+            exposureCompleted = False
+
+            ExposureProgressTimer.Interval = 200
+            ExposureProgressTimer.Start()
+            ' The same pair Create_Dark_Frames uses: one blocking call on a worker, or the camera's timer.
+            If ckbkxExposureMethod.Checked = True Then
+                BackgroundWorker1.RunWorkerAsync()
+            Else
+                StartImage()
+            End If
+
+        Catch ex As Exception
+            ErrorMessage = ex.ToString & " Form1 ExposureTimeDelay_Tick"
+            WriteErrorMessage()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Starts an exposure of ExposureUpDown seconds on the camera's own timer; timerExp reads it
+    ''' out once the timer has run out.
+    ''' </summary>
+    Public Sub StartImage()
+        Try
+            exposureCompleted = False
+            If CameraConnected = False Then
+                MessageBox.Show("Check camera connections", "SkyEye Capture", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                DarknessCheckTimer.Stop()
+                Exit Sub
+            End If
+
+            cameraImageData(selectedCamera).camHandle = camHandles(selectedCamera)
+            cameraImageData(selectedCamera).flags = 3
+            cameraImageData(selectedCamera).xBin = 1
+            cameraImageData(selectedCamera).yBin = 1
+            cameraImageData(selectedCamera).imageWidth = cameraInfo(selectedCamera).imageWidth
+            cameraImageData(selectedCamera).imageHeight = cameraInfo(selectedCamera).imageHeight
+            cameraImageData(selectedCamera).exposureTime = ExposureUpDown * 1000
+
+            sxUtilities.setTimer(cameraImageData(selectedCamera).camHandle, cameraImageData(selectedCamera).exposureTime)
+            timerExp.Interval = 100
+            timerExp.Enabled = True
+
+        Catch ex As Exception
+            ErrorMessage = ex.ToString & " Form1 StartImage"
+            WriteErrorMessage()
+        End Try
+    End Sub
+
     Public Sub getImage(ByVal expTime As Integer)
 
         Dim startTime As Integer
@@ -71,7 +213,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Public Sub timerExp_Tick(ByVal sender As Object, ByVal e As EventArgs)
+    Public Sub timerExp_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timerExp.Tick
 
 
         Dim timerValue As UInteger = 0
@@ -116,7 +258,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub BackgroundWorker4_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker4_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker4.DoWork
         ' DrawImage runs on the worker thread and touches no controls; the completed handler does
         ' the UI work.
         DrawImage()
@@ -237,7 +379,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub BackgroundWorker4_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker4_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker4.RunWorkerCompleted
 
         ' StopExposure = 2 drops the result entirely; Dark_Frame_Subtract sets it when no dark
         ' frame file exists.
@@ -265,7 +407,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ExposureProgressTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExposureProgressTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExposureProgressTimer.Tick
         Try
 
             If ExposureUpDown <= 3 Then
@@ -294,7 +436,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' ExposureUpDown is in seconds and the camera takes milliseconds: 30 becomes 30000.
         CameraShutterTime = ExposureUpDown * 1000
         TakeImage()
@@ -458,7 +600,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub backgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub backgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
         If StopExposure = 2 Then Exit Sub
 
@@ -846,7 +988,7 @@ skip1:
 #Region "Camera Brightness Control"
 
 
-    Private Sub TBarContrast_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TBarContrast_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBarContrast.Scroll
         'THIS SUB IS RESPONSIBLE FOR CHANGING CONTRAST
         Try
 
@@ -867,7 +1009,7 @@ skip1:
         End Try
 
     End Sub
-    Private Sub TBarBrightness_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TBarBrightness_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBarBrightness.Scroll
         'THIS SUB IS RESPONSIBLE FOR CHANGING BRIGHTNESS
         Try
             BrightnessValue = TBarBrightness.Value / 100
@@ -884,7 +1026,7 @@ skip1:
         End Try
     End Sub
 
-    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         Try
             'THIS SUB IS RESPONSIBLE FOR RESETTING THE IMAGE TO ORIGINAL BRIGHTNESS AND CONTRAST
             TBarBrightness.Value = 0

@@ -451,7 +451,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Public Sub DarknessCheckTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub DarknessCheckTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DarknessCheckTimer.Tick
         'This timer starts a new exposure to check the darkness, one image at a time.
 
         ExposureStop = False
@@ -462,7 +462,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub DarkFrameCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DarkFrameCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DarkFrameCheckBox.CheckedChanged
         If DarkFrameCheckBox.Checked = False Then
             Dark_Subtract_On = False
         Else : Dark_Subtract_On = True
@@ -471,7 +471,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub DarkRoutineButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DarkRoutineButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DarkRoutineButton.Click
         Create_Dark_Frames()
     End Sub
 
@@ -600,7 +600,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub DarkProcessLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DarkProcessLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DarkProcessLabel.Click
         DarkProcessLabel.Visible = False
 
     End Sub
@@ -609,7 +609,7 @@ Partial Public Class Form1
     ''' The timer adds one dot every 700 ms. After five dots (3.5 s) the text is restored from
     ''' templabel.
     ''' </summary>
-    Private Sub TakeDarkLabelTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TakeDarkLabelTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TakeDarkLabelTimer.Tick
         'This timer is used to add a .. to the label indicating that dark frames are being acquired
         DarkProcessLabel.Text = DarkProcessLabel.Text + "."
         labelcounter = labelcounter + 1
@@ -619,7 +619,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub DarkLabelTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DarkLabelTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DarkLabelTimer.Tick
         ' This clears both dark-frame labels 10 s after completion, or whenever the timer is next
         ' started.
         DarkLabelTimer.Enabled = False
@@ -631,7 +631,7 @@ Partial Public Class Form1
     ''' These two boxes are mutually exclusive, and one of them is always checked. Unchecking the
     ''' only checked box checks it again.
     ''' </summary>
-    Public Sub AutoStartCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub AutoStartCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoStartCheckbox.CheckedChanged
         If AutoStartCheckbox.Checked = True Then
             DaynightCheckbox.Checked = False
             SentinelOn = 1
@@ -642,7 +642,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Public Sub DaynightCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub DaynightCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DaynightCheckbox.CheckedChanged
         If DaynightCheckbox.Checked = True Then
             AutoStartCheckbox.Checked = False
             SentinelOn = 0
@@ -654,7 +654,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ExposureNumericUpDown_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExposureNumericUpDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExposureNumericUpDown.Click
         Try
             ExposureUpDown = ExposureNumericUpDown.Value
             ' Raising Minimum above the current Value pulls Value up to the new Minimum.
@@ -692,7 +692,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Public Sub Placeholdebtn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub Placeholdebtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Placeholdebtn.Click
         Try
             'Make the color darker
             Placeholdertextbox.ForeColor = Color.Gray
@@ -735,7 +735,7 @@ Partial Public Class Form1
 
     End Function
 
-    Public Sub WebHostTestbtn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub WebHostTestbtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebHostTestbtn.Click
 
         Connect_To_Server()
         ' HostConnected is set at once, before Test_WebHost runs from the label timer 500 ms
@@ -792,14 +792,14 @@ Partial Public Class Form1
     End Sub
 
 
-    Public Sub WebserverLabelTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub WebserverLabelTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WebserverLabelTimer.Tick
         WebserverResponseLabel.Text = "Connecting to host..."
         ' This is a one-shot timer: it turns itself off before testing the host.
         WebserverLabelTimer.Enabled = False
         Test_WebHost()
     End Sub
 
-    Public Sub InternetHostCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub InternetHostCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InternetHostCheckbox.CheckedChanged
         If InternetHostCheckbox.Checked = True Then
             HostnameTextBox.Enabled = True
             UsernameTextBox.Enabled = True

@@ -135,7 +135,7 @@ Partial Public Class Form1
         BackgroundWorker2.RunWorkerAsync()
     End Sub
 
-    Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         Try
             ' This must be set before ReportProgress, which throws when progress reporting is off.
             BackgroundWorker2.WorkerReportsProgress = True
@@ -170,13 +170,13 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub BackgroundWorker2_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs)
+    Private Sub BackgroundWorker2_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker2.ProgressChanged
         ' Progress values are 0, 40 and 100, which fit the bar's range.
         UpdateProgressBar.Value = e.ProgressPercentage
         MovieProgressBar.Value = UpdateProgressBar.Value
     End Sub
 
-    Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         ' This is a one-shot timer: the tick 800 ms later clears the bars and updates the labels.
         TimerProgressBar.Interval = 800
         TimerProgressBar.Enabled = True
@@ -198,7 +198,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub TimerProgressBar_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerProgressBar_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerProgressBar.Tick
         TimerProgressBar.Enabled = False
         MovieProgressBar.Value = 0
         UpdateProgressBar.Value = 0
@@ -225,20 +225,20 @@ Partial Public Class Form1
     End Sub
 
 
-    Sub HostnameTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub HostnameTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HostnameTextBox.TextChanged
 
         HostName = HostnameTextBox.Text
     End Sub
 
-    Sub UsernameTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub UsernameTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsernameTextBox.TextChanged
         Username = UsernameTextBox.Text
     End Sub
 
-    Sub PasswordTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub PasswordTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasswordTextBox.TextChanged
         Password = PasswordTextBox.Text
     End Sub
 
-    Sub ImagePathButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub ImagePathButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImagePathButton.Click
         Open_sfd_dialog()
     End Sub
 
@@ -316,7 +316,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Sub FtpBrowserButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub FtpBrowserButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FtpBrowserButton.Click
         OpenFtpDialog()
     End Sub
 
@@ -337,7 +337,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Sub FullScreenButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub FullScreenButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FullScreenButton.Click
         z += 1
         If z > 2 Then
             z = 1
@@ -355,11 +355,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Sub ServerPathTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub ServerPathTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServerPathTextBox.TextChanged
         TargetPath = ServerPathTextBox.Text
     End Sub
 
-    Sub MovieCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub MovieCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MovieCheckBox.CheckedChanged
         If sender.checked = True Then
             MovieOn = True
         End If
@@ -589,7 +589,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Sub TimerFileDelete_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub TimerFileDelete_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerFileDelete.Tick
         'After 25 seconds delete the anomaly files
         TimerFileDelete.Enabled = False
         UploadPlaceholder()

@@ -74,7 +74,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Public Sub TimerMovieProcess_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub TimerMovieProcess_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerMovieProcess.Tick
         Try
 
             ' The timer switches itself off and stays off until it is enabled again.
@@ -160,14 +160,14 @@ Partial Public Class Form1
 
 
     End Sub
-    Public Sub UploadNumericUpDown_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub UploadNumericUpDown_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UploadNumericUpDown.ValueChanged
         ProcessInterval = Convert.ToInt32(UploadNumericUpDown.Value)
     End Sub
 
     ''' <summary>
     ''' An index of -1 or above 3 leaves the previous values in place.
     ''' </summary>
-    Public Sub MovieFormatComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub MovieFormatComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MovieFormatComboBox.SelectedIndexChanged
         If MovieFormatComboBox.SelectedIndex = 0 Then
             FormatType = "mp4"
             CodecType = " "
@@ -190,7 +190,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Public Sub FrameRateNumericUpDown_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub FrameRateNumericUpDown_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FrameRateNumericUpDown.ValueChanged
         Filecounter = Convert.ToInt32(FrameCountUpDown.Value)
     End Sub
 
@@ -203,7 +203,7 @@ Partial Public Class Form1
     ''' Each click advances the toggle: 1 starts or resumes the scan, and 2 pauses it. scanPause
     ''' cycles 0, 1, 2.
     ''' </summary>
-    Private Sub Detection_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Detection_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Detection_Button.Click
         startButtontoggle += 1
         scanPause += 1
         If scanPause > 2 Then scanPause = 0

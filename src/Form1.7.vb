@@ -22,7 +22,7 @@ Partial Public Class Form1
 
 #Region "Active Home ComTool"
 
-    Public Sub ActiveHomeTrafficAction(ByVal bszRecv As Object, ByVal vParm1 As Object, ByVal vParm2 As Object, ByVal vParm3 As Object, ByVal vParm4 As Object, ByVal vParm5 As Object, ByVal vReserved As Object)
+    Public Sub ActiveHomeTrafficAction(ByVal bszRecv As Object, ByVal vParm1 As Object, ByVal vParm2 As Object, ByVal vParm3 As Object, ByVal vParm4 As Object, ByVal vParm5 As Object, ByVal vReserved As Object) Handles myActiveHome.RecvAction
         ' Tasks to perform depending on the event
 
         ActiveHomeTraffic = (bszRecv & " " & vParm1 & " " & vParm2 & " " & vParm3 & " " & vParm4 & " " & vParm5)
@@ -41,7 +41,7 @@ Partial Public Class Form1
 
 #Region "X10 Scheduling Controls"
 
-    Private Sub X10Toggle_Click(sender As Object, e As EventArgs)
+    Private Sub X10Toggle_Click(sender As Object, e As EventArgs) Handles X10Toggle.Click
         Try
             ' X10Click cycles 1, 2, 1, ... State 1 switches K1 on and K2 off; state 2 does the
             ' reverse.
@@ -214,7 +214,7 @@ ErrHnd:
 
 #Region "Main PreviewWindow - Mouse Move Event"
 
-    Private Sub MainPreviewWindow_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub MainPreviewWindow_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles MainPreviewWindow.MouseMove
         'used to show magnitude number by looking up the pixel value and calculating the magnitude
         Try
             xLocation.Visible = True
@@ -240,7 +240,7 @@ ErrHnd:
         End Try
     End Sub
 
-    Private Sub MainPreviewWindow_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MainPreviewWindow_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainPreviewWindow.MouseLeave
         xLocation.Visible = False
         yLocation.Visible = False
         MagLabel.Visible = False
@@ -253,7 +253,7 @@ ErrHnd:
 
 #Region "Autosave Preview Window ImagePath ToolTip"
 
-    Private Sub ImagePathTextbox_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ImagePathTextbox_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImagePathTextbox.MouseHover
         ToolTip1.InitialDelay = 50
         ToolTip1.SetToolTip(ImagePathTextbox, ImagePathTextbox.Text)
     End Sub
@@ -262,12 +262,12 @@ ErrHnd:
 
 #Region "Connection Tab ToolTips"
 
-    Private Sub ServerPathTextBox_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ServerPathTextBox_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServerPathTextBox.MouseHover
         ToolTip1.InitialDelay = 50
         ToolTip1.SetToolTip(ServerPathTextBox, ServerPathTextBox.Text)
     End Sub
 
-    Private Sub Placeholdertextbox_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Placeholdertextbox_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Placeholdertextbox.MouseHover
         ToolTip1.InitialDelay = 50
         ToolTip1.SetToolTip(Placeholdertextbox, Placeholdertextbox.Text)
     End Sub
@@ -278,7 +278,7 @@ ErrHnd:
 
 #Region "Detected Anomaly Window - Mouse Move Event"
 
-    Private Sub PictureBox2_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PictureBox2_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
         'used to show magnitude number in the detection tab when mouse hovers over the detection 
         Try
             xDetectionLabel.Visible = True
@@ -296,7 +296,7 @@ ErrHnd:
         End Try
     End Sub
 
-    Private Sub PictureBox2_MouseLeave(sender As Object, e As System.EventArgs)
+    Private Sub PictureBox2_MouseLeave(sender As Object, e As System.EventArgs) Handles PictureBox2.MouseLeave
         xDetectionLabel.Visible = False
         MagDetectionLabel.Visible = False
     End Sub
@@ -383,7 +383,7 @@ ErrHnd:
 
 #Region "Anomaly Sensitivity Trackbar Scroll Event"
 
-    Private Sub SensitivityTrackbar_Scroll(sender As System.Object, e As System.EventArgs)
+    Private Sub SensitivityTrackbar_Scroll(sender As System.Object, e As System.EventArgs) Handles SensitivityTrackbar.Scroll
         Try
             ' The label reverses the trackbar: value 100 shows 200. A value of 60 gives 240, which
             ' is shown as "All".
@@ -397,7 +397,7 @@ ErrHnd:
 
 #Region "Auto Exposure Checkbox Click Event"
 
-    Private Sub AutoExposureCheckbox_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub AutoExposureCheckbox_Click(sender As System.Object, e As System.EventArgs) Handles AutoExposureCheckbox.Click
 
         If AutoExposureCheckbox.Checked = True Then
             ' Auto exposure fixes the exposure at 1 and locks the control until it is unchecked.
@@ -487,7 +487,7 @@ ErrHnd:
 
 #Region "Autoexposure Trackbar Event"
 
-    Private Sub AutoExposureTrackBar_Scroll(sender As System.Object, e As System.EventArgs)
+    Private Sub AutoExposureTrackBar_Scroll(sender As System.Object, e As System.EventArgs) Handles AutoExposureTrackBar.Scroll
         ' The label shows ten times the trackbar value; for example, 5 shows 50.
         AutoExposureTrackbarLbl.Text = AutoExposureTrackBar.Value * 10
     End Sub
@@ -496,7 +496,7 @@ ErrHnd:
 
 #Region "Date Stamp Checkbox - Checked Changed Event"
 
-    Private Sub DateStampCheckbox_Click(sender As Object, e As EventArgs)
+    Private Sub DateStampCheckbox_Click(sender As Object, e As EventArgs) Handles DateStampCheckbox.Click
         If sender.checked = True Then
             DateStampOn = True
         Else
@@ -508,7 +508,7 @@ ErrHnd:
 
 #Region "Detect Anomaly Checkbox - Checked Changed Event"
 
-    Private Sub DetectAnomalyCheckBox_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub DetectAnomalyCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles DetectAnomalyCheckBox.CheckedChanged
         If sender.checked = True Then
             DetectAnomalyOn = True
         Else
@@ -520,7 +520,7 @@ ErrHnd:
 
 #Region "Increment Files Checkbox - Checked Changed Event"
 
-    Private Sub IncrementFilesCheckbox_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub IncrementFilesCheckbox_CheckedChanged(sender As Object, e As EventArgs) Handles IncrementFilesCheckbox.CheckedChanged
         If sender.checked = True Then
             IncrementFilesOn = True
         Else
@@ -532,7 +532,7 @@ ErrHnd:
 
 #Region "Detection Movie Checkbox - Checked Changed Event"
 
-    Private Sub DetectionMovieCheckbox_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub DetectionMovieCheckbox_CheckedChanged(sender As Object, e As EventArgs) Handles DetectionMovieCheckbox.CheckedChanged
         If sender.checked = True Then
             AnomalyMovieOn = True
         Else
@@ -544,7 +544,7 @@ ErrHnd:
 
 #Region "Check For Updates"
 
-    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         InstallUpdateSyncWithInfo()
     End Sub
 
@@ -629,13 +629,13 @@ ErrHnd:
 
 #End Region
 
-    Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs)
+    Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs) Handles TrackbarStretch.Scroll
         Tracklbl.Text = TrackbarStretch.Value
     End Sub
 
 #Region "Exposure Threshold Controls"
 
-    Private Sub NumUpDnExpThreshold_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NumUpDnExpThreshold_ValueChanged(sender As Object, e As EventArgs) Handles NumUpDnExpThreshold.ValueChanged
         ' Bold marks the two default values set by the exposure method checkbox.
         If NumUpDnExpThreshold.Value = 80 Or NumUpDnExpThreshold.Value = 40 Then
             NumUpDnExpThreshold.Font = New Font(NumUpDnExpThreshold.Font, FontStyle.Bold)
@@ -644,7 +644,7 @@ ErrHnd:
         End If
     End Sub
 
-    Private Sub NumUpDnSentinel_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NumUpDnSentinel_ValueChanged(sender As Object, e As EventArgs) Handles NumUpDnSentinel.ValueChanged
         ' Bold marks the value 230.
         If NumUpDnSentinel.Value = 230 Then
             NumUpDnSentinel.Font = New Font(NumUpDnSentinel.Font, FontStyle.Bold)
@@ -653,7 +653,7 @@ ErrHnd:
         End If
     End Sub
 
-    Private Sub ckbkxExposureMethod_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ckbkxExposureMethod_CheckedChanged(sender As Object, e As EventArgs) Handles ckbkxExposureMethod.CheckedChanged
         ' The default is applied only when no threshold has been saved (exp_Thrshld = 0). It is 80
         ' when checked and 40 when unchecked.
         If ckbkxExposureMethod.Checked And My.Settings.exp_Thrshld = 0 Then NumUpDnExpThreshold.Value = 80

@@ -424,6 +424,7 @@ Partial Public Class Form1
     Public exposureCompleted As Boolean 'please view these two variables in imagesequence. 
     Public BrightnessMouseDown As Boolean
     Public retrycounter As Integer
+    Public UploadSuccess As Boolean = True 'set False by a failed upload, back to True once its status is shown
     ''' <summary>
     ''' Because this is Shared, a second Form1 instance would read and reset the same flag.
     ''' </summary>
