@@ -1,0 +1,25 @@
+''' <summary>
+''' Opens Form1 the way My.Application starts the program (OnCreateMainForm, then shown), in a
+''' home folder of the tests' own (test.runsettings), with a fresh error log.
+''' </summary>
+Friend Class StartUp
+    Inherits Global.SkyEye.My.MyApplication
+
+    Friend Shared ReadOnly DataFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "gallavex", "skyeye_data")
+    Friend Shared ReadOnly ErrorLog As String = Path.Combine(DataFolder, "errorlog.txt")
+
+    Friend Shared Function OpenMainForm() As Global.SkyEye.Form1
+        If File.Exists(ErrorLog) Then File.Delete(ErrorLog)
+        Dim app As New StartUp()
+        app.OnCreateMainForm()
+        Dim form As Global.SkyEye.Form1 = app.MainForm
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>What the program logged since the form was opened.</summary>
+    Friend Shared Function LoggedErrors() As String
+        Return If(File.Exists(ErrorLog), File.ReadAllText(ErrorLog), "")
+    End Function
+End Class

@@ -1,0 +1,50 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs each test's body on one UI thread that pumps messages, as the program runs on its own,
+''' so that forms, timers and background workers behave as they do in the program.
+''' </summary>
+Friend Module Ui
+    Private uiThread As Thread
+    Private marshal As Control
+
+    Friend Sub Run(ByVal body As Action)
+        If uiThread Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            uiThread = New Thread(Sub()
+                                      marshal = New Control()
+                                      marshal.CreateControl()
+                                      ready.Set()
+                                      Application.Run()
+                                  End Sub)
+            uiThread.IsBackground = True
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.Start()
+            ready.WaitOne()
+        End If
+        Dim failure As Exception = Nothing
+        marshal.Invoke(New MethodInvoker(Sub()
+                                             Try
+                                                 body()
+                                             Catch ex As Exception
+                                                 failure = ex
+                                             End Try
+                                         End Sub))
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>Pumps messages until the condition holds; fails after the given seconds.</summary>
+    Friend Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 30)
+        Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
+        Do Until condition()
+            If DateTime.Now > limit Then Throw New TimeoutException("Condition not met within " & seconds & " s")
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ''' <summary>Raises a control's event as a user's action does, through its protected On... method.</summary>
+    Friend Sub Raise(ByVal target As Object, ByVal onMethod As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(onMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, New Object() {e})
+    End Sub
+End Module
