@@ -25,6 +25,7 @@ Partial Public Class Form1
         Try
 
             Reader = New StreamReader(ftpRequest.GetResponse().GetResponseStream())
+            Form2.ListView1.Items.Clear()
             line = Reader.ReadLine()
             Do While Not line Is Nothing
                 ' Any NLST entry without "." is shown as a folder.
@@ -35,7 +36,6 @@ Partial Public Class Form1
                 End If
                 line = Reader.ReadLine()
             Loop
-            Form2.ListView1.Items.Clear()
             Reader.Close()
             Reader = Nothing
             ftpRequest = Nothing
