@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Opens Form1 the way My.Application starts the program (OnCreateMainForm, then shown), in a
-''' home folder of the tests' own (test.runsettings), with a fresh error log.
+''' home folder of the tests' own (test.runsettings), with a fresh error log and, unless a test
+''' keeps them, the settings' defaults.
 ''' </summary>
 Friend Class StartUp
     Inherits Global.SkyEye.My.MyApplication
@@ -8,8 +9,14 @@ Friend Class StartUp
     Friend Shared ReadOnly DataFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "gallavex", "skyeye_data")
     Friend Shared ReadOnly ErrorLog As String = Path.Combine(DataFolder, "errorlog.txt")
 
-    Friend Shared Function OpenMainForm() As Global.SkyEye.Form1
+    Friend Shared Function OpenMainForm(Optional ByVal keepSettings As Boolean = False) As Global.SkyEye.Form1
         If File.Exists(ErrorLog) Then File.Delete(ErrorLog)
+        If Not keepSettings Then
+            Dim settings = Global.SkyEye.My.MySettings.Default
+            For Each setting As Configuration.SettingsProperty In settings.Properties
+                settings(setting.Name) = Convert.ChangeType(setting.DefaultValue, setting.PropertyType, Globalization.CultureInfo.InvariantCulture)
+            Next
+        End If
         Dim app As New StartUp()
         app.OnCreateMainForm()
         Dim form As Global.SkyEye.Form1 = app.MainForm

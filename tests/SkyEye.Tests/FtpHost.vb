@@ -1,0 +1,57 @@
+''' <summary>
+''' A real FTP host for the tests: Debian's python3-pyftpdlib on 127.0.0.1, started once and
+''' stopped when the tests end, serving a scratch folder to the user skyeye.
+''' </summary>
+Friend Module FtpHost
+    Friend Const User As String = "skyeye"
+    Friend Const Secret As String = "night-sky"
+    Private server As Process
+    Private rootFolder As String
+    Private hostAndPort As String
+
+    Friend ReadOnly Property Root As String
+        Get
+            Start()
+            Return rootFolder
+        End Get
+    End Property
+
+    Friend ReadOnly Property Host As String
+        Get
+            Start()
+            Return hostAndPort
+        End Get
+    End Property
+
+    Private Sub Start()
+        If server IsNot Nothing Then Exit Sub
+        rootFolder = Scratch.NewFolder()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+                ' The server is stopped when the tests' process ends and its standard input closes.
+        server = Process.Start(New ProcessStartInfo("/bin/sh", String.Format("-c ""/usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p {0} -w -d {1} -u {2} -P {3} >/dev/null 2>&1 & cat >/dev/null; kill $!""", port, rootFolder, User, Secret)) With {.UseShellExecute = False, .RedirectStandardInput = True})
+        hostAndPort = "127.0.0.1:" & port
+        Ui.WaitFor(Function()
+                       Try
+                           Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
+                               Return True
+                           End Using
+                       Catch ex As Net.Sockets.SocketException
+                           Return False
+                       End Try
+                   End Function, 20)
+    End Sub
+
+    ''' <summary>Enters the host's credentials and clicks Connect on the Settings tab, as a user does.</summary>
+    Friend Sub Connect(ByVal form As Global.SkyEye.Form1)
+        form.OptionTab.SelectedTab = form.TabPage1
+        form.InternetHostCheckbox.Checked = True
+        form.HostnameTextBox.Text = Host
+        form.UsernameTextBox.Text = User
+        form.PasswordTextBox.Text = Secret
+        form.WebHostTestbtn.PerformClick()
+        Ui.WaitFor(Function() form.WebServerStatusLabel.Text = "Connected")
+    End Sub
+End Module

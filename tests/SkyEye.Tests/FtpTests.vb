@@ -1,0 +1,47 @@
+Public Class FtpTests
+
+    Private Shared Function Listed(ByVal browser As Global.SkyEye.Form2) As String()
+        Return browser.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PathToHostListsTheHostAndEachFrameIsUploadedToTheChosenPath()
+        Directory.CreateDirectory(Path.Combine(FtpHost.Root, "night"))
+        File.WriteAllText(Path.Combine(FtpHost.Root, "night", "old.jpg"), "old")
+        File.WriteAllText(Path.Combine(FtpHost.Root, "readme.txt"), "readme")
+        Dim folder = Scratch.NewFolder()
+        Ui.Run(Sub()
+                   Dim form = StartUp.OpenMainForm()
+                   Try
+                       FtpHost.Connect(form)
+                       Dim browser = Global.SkyEye.My.MyProject.Forms.Form2
+                       Assert.True(browser.Visible)
+                       Assert.Equal(New String() {"<Folder>   night", "readme.txt"}, Listed(browser).OrderBy(Function(n) n).ToArray())
+
+                       browser.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "<Folder>   night").Selected = True
+                       Ui.Raise(browser.ListView1, "OnItemActivate", EventArgs.Empty)
+                       Assert.Equal(New String() {"old.jpg"}, Listed(browser))
+                       browser.FileNameTextBox.Text = "sky"
+                       browser.OKButton.PerformClick()
+                       Assert.Equal("ftp://" & FtpHost.Host & "/night/sky.jpg", form.TargetPath)
+
+                       form.OptionTab.SelectedTab = form.TabPage3
+                       form.connectBtn.PerformClick()
+                       form.Fname = Path.Combine(folder, "sky")
+                       form.AutoExposureCheckbox.Checked = False
+                       form.DaynightCheckbox.Checked = True
+                       form.Startbtn.PerformClick()
+                       Ui.WaitFor(Function() File.Exists(Path.Combine(FtpHost.Root, "night", "sky.jpg")))
+                       form.Startbtn.PerformClick()
+                       Ui.WaitFor(Function() Not form.BackgroundWorker2.IsBusy)
+                       Using frame As New Bitmap(Path.Combine(FtpHost.Root, "night", "sky.jpg"))
+                           Assert.Equal(New Size(1392, 1040), frame.Size)
+                       End Using
+                       Assert.Equal("", StartUp.LoggedErrors())
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+End Class
