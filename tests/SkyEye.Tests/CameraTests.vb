@@ -37,7 +37,107 @@ Public Class CameraTests
                        End Using
                        Assert.True(File.Exists(Path.Combine(folder, "sky.jpg")))
                        Assert.Equal("24", form.AduValueLabel.Text)
+
+                       form.FullScreenButton.PerformClick()
+                       Dim zoom = Global.SkyEye.My.MyProject.Forms.Form3
+                       Assert.True(zoom.Visible)
+                       Assert.Equal(New Size(800, 600), zoom.Size)
+                       Assert.Same(form.MainPreviewWindow.Image, zoom.Full_screen_Picture_Box.Image)
+                       form.FullScreenButton.PerformClick()
+                       Assert.False(zoom.Visible)
                        Assert.Equal("", StartUp.LoggedErrors())
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SentinelModeCapturesByNightAndIdlesWithThePlaceholderByDay()
+        Dim folder = Scratch.NewFolder()
+        Dim scene = Scratch.NewFolder()
+        Dim placeholder = Path.Combine(folder, "closed.jpg")
+        Using picture As New Bitmap(320, 240)
+            picture.Save(placeholder, Imaging.ImageFormat.Jpeg)
+        End Using
+        Scratch.ShowScene(scene, 0)
+        Try
+            Ui.Run(Sub()
+                       Dim form = StartUp.OpenMainForm()
+                       Try
+                           FtpHost.Connect(form)
+                           Global.SkyEye.My.MyProject.Forms.Form2.Close()
+                           form.ServerPathTextBox.Text = "ftp://" & FtpHost.Host & "/sentinel.jpg"
+                           form.OptionTab.SelectedTab = form.TabPage3
+                           form.connectBtn.PerformClick()
+                           form.Fname = Path.Combine(folder, "sky")
+                           form.PlaceholderImage = placeholder
+                           form.AutoExposureCheckbox.Checked = False
+                           Assert.True(form.AutoStartCheckbox.Checked)
+                           form.Startbtn.PerformClick()
+
+                           ' Night: the heater is switched on and frames follow one another.
+                           Ui.WaitFor(Function() form.ImageFileCounter >= 2)
+                           Assert.True(form.DarkEnough)
+                           Assert.True(Scratch.SameColour(Global.SkyEye.My.Resources.Heater_On, form.X10Toggle.Image))
+
+                           ' Day: after three bright frames the camera idles, the heater goes off, and the
+                           ' placeholder is saved as the frame and uploaded.
+                           Scratch.ShowScene(scene, 255)
+                           Ui.WaitFor(Function() form.DaylightStop)
+                           Assert.Equal("Idle", form.CameraStatusLabel.Text)
+                           Assert.False(form.DarkEnough)
+                           Assert.True(Scratch.SameColour(Global.SkyEye.My.Resources.Heater_Off, form.X10Toggle.Image))
+                           Using frame As New Bitmap(form.Fname & ".jpg")
+                               Assert.Equal(New Size(320, 240), frame.Size)
+                           End Using
+                           form.TimerFileDelete.Interval = 100
+                           Ui.WaitFor(Function() File.ReadAllBytes(Path.Combine(FtpHost.Root, "sentinel.jpg")).SequenceEqual(File.ReadAllBytes(placeholder)))
+
+                           ' Night again: the sky check finds it dark and capture goes on.
+                           Scratch.ShowScene(scene, 0)
+                           form.DarknessCheckTimer.Interval = 100
+                           Ui.WaitFor(Function() form.DarkEnough AndAlso form.ImageFileCounter >= 2)
+                           Assert.False(form.DaylightStop)
+                           Assert.True(Scratch.SameColour(Global.SkyEye.My.Resources.Heater_On, form.X10Toggle.Image))
+                           form.Startbtn.PerformClick()
+                           Assert.Equal("", StartUp.LoggedErrors())
+                       Finally
+                           form.Close()
+                       End Try
+                   End Sub)
+        Finally
+            Environment.SetEnvironmentVariable("SXDOTNET_SCENE", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartExposureHonoursTheDelayAndDoesNothingWhileExposingOrAfterStop()
+        Ui.Run(Sub()
+                   Dim form = StartUp.OpenMainForm()
+                   Try
+                       form.connectBtn.PerformClick()
+                       form.Fname = Path.Combine(Scratch.NewFolder(), "sky")
+                       form.AutoExposureCheckbox.Checked = False
+                       form.ExposureNumericUpDown.Value = 2
+                       form.DelayNumericUpDown.Value = 1
+                       form.DaynightCheckbox.Checked = True
+                       form.Startbtn.PerformClick()
+                       Assert.True(form.ExposureTimeDelay.Enabled)
+                       Assert.Equal(1000, form.ExposureTimeDelay.Interval)
+                       Assert.False(form.timerExp.Enabled)
+
+                       Ui.WaitFor(Function() form.timerExp.Enabled, 5)
+                       form.ExposureNumericUpDown.Value = 5
+                       form.StartExposure()
+                       Assert.Equal(2UI, form.ExposureUpDown)
+                       Assert.False(form.ExposureTimeDelay.Enabled)
+
+                       form.Startbtn.PerformClick()
+                       Assert.Equal("Start", form.Startbtn.Text)
+                       Assert.False(form.timerExp.Enabled)
+                       form.StartExposure()
+                       Assert.False(form.ExposureTimeDelay.Enabled Or form.timerExp.Enabled Or form.BackgroundWorker1.IsBusy)
                    Finally
                        form.Close()
                    End Try

@@ -16,7 +16,8 @@ Public Class FtpTests
                        FtpHost.Connect(form)
                        Dim browser = Global.SkyEye.My.MyProject.Forms.Form2
                        Assert.True(browser.Visible)
-                       Assert.Equal(New String() {"<Folder>   night", "readme.txt"}, Listed(browser).OrderBy(Function(n) n).ToArray())
+                       Assert.Contains("<Folder>   night", Listed(browser))
+                       Assert.Contains("readme.txt", Listed(browser))
 
                        browser.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "<Folder>   night").Selected = True
                        Ui.Raise(browser.ListView1, "OnItemActivate", EventArgs.Empty)

@@ -5,4 +5,23 @@ Friend Module Scratch
         Directory.CreateDirectory(folder)
         Return folder
     End Function
+
+    ''' <summary>Points the camera stand-in (SXDOTNET_SCENE) at a scene of one even grey level.</summary>
+    Friend Sub ShowScene(ByVal folder As String, ByVal level As Integer)
+        For Each old In Directory.GetFiles(folder)
+            File.Delete(old)
+        Next
+        Using scene As New Bitmap(64, 48)
+            Using g = Graphics.FromImage(scene)
+                g.Clear(Color.FromArgb(level, level, level))
+            End Using
+            scene.Save(Path.Combine(folder, "sky.png"), Imaging.ImageFormat.Png)
+        End Using
+        Environment.SetEnvironmentVariable("SXDOTNET_SCENE", folder)
+    End Sub
+
+    ''' <summary>Whether two pictures have the same colour at their top left pixel.</summary>
+    Friend Function SameColour(ByVal a As Image, ByVal b As Image) As Boolean
+        Return CType(a, Bitmap).GetPixel(0, 0) = CType(b, Bitmap).GetPixel(0, 0)
+    End Function
 End Module
