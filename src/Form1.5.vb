@@ -499,7 +499,8 @@ Partial Public Class Form1
 
             'sort files by name and write to a text file
             If DetectionRunning Then
-                For loopcnt = 0 To MaxFileNumber - 2
+                ' One line per copy: MaxFileNumber - 2 copies, Sub0 to Sub(MaxFileNumber - 3).
+                For loopcnt = 0 To MaxFileNumber - 3
                     sbList.AppendLine(Savedpath & "\TempFolder\" & "Sub" & loopcnt & ".jpg")
 
                 Next
