@@ -23,7 +23,7 @@ Public Class CameraTests
                    Dim form = StartUp.OpenMainForm()
                    Try
                        form.connectBtn.PerformClick()
-                       form.Fname = Path.Combine(folder, "sky")
+                       form.Fname = Scratch.FrameName(folder)
                        form.AutoExposureCheckbox.Checked = False
                        form.ExposureNumericUpDown.Value = 2
                        form.IncrementFilesCheckbox.Checked = True
@@ -70,7 +70,7 @@ Public Class CameraTests
                            form.ServerPathTextBox.Text = "ftp://" & FtpHost.Host & "/sentinel.jpg"
                            form.OptionTab.SelectedTab = form.TabPage3
                            form.connectBtn.PerformClick()
-                           form.Fname = Path.Combine(folder, "sky")
+                           form.Fname = Scratch.FrameName(folder)
                            form.PlaceholderImage = placeholder
                            form.AutoExposureCheckbox.Checked = False
                            Assert.True(form.AutoStartCheckbox.Checked)
@@ -117,7 +117,7 @@ Public Class CameraTests
                    Dim form = StartUp.OpenMainForm()
                    Try
                        form.connectBtn.PerformClick()
-                       form.Fname = Path.Combine(Scratch.NewFolder(), "sky")
+                       form.Fname = Scratch.FrameName(Scratch.NewFolder())
                        form.AutoExposureCheckbox.Checked = False
                        form.ExposureNumericUpDown.Value = 2
                        form.DelayNumericUpDown.Value = 1

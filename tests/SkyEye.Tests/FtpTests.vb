@@ -28,7 +28,7 @@ Public Class FtpTests
 
                        form.OptionTab.SelectedTab = form.TabPage3
                        form.connectBtn.PerformClick()
-                       form.Fname = Path.Combine(folder, "sky")
+                       form.Fname = Scratch.FrameName(folder)
                        form.AutoExposureCheckbox.Checked = False
                        form.DaynightCheckbox.Checked = True
                        form.Startbtn.PerformClick()

@@ -45,7 +45,7 @@ Public Class MovieTests
                 Dim form = StartUp.OpenMainForm()
                 Try
                     form.connectBtn.PerformClick()
-                    form.Fname = Path.Combine(folder, "sky")
+                    form.Fname = Scratch.FrameName(folder)
                     form.IncrementFilesCheckbox.Checked = False
                     form.AutoExposureCheckbox.Checked = False
                     form.DaynightCheckbox.Checked = True
@@ -91,7 +91,7 @@ Public Class MovieTests
             Sub()
                 Dim form = StartUp.OpenMainForm()
                 Try
-                    form.Fname = Path.Combine(folder, "sky")
+                    form.Fname = Scratch.FrameName(folder)
                     form.DetectionRunning = True
                     form.StartFileCopy()
                     Dim temp = Path.Combine(anomalies, "TempFolder")

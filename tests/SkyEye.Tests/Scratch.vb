@@ -6,6 +6,11 @@ Friend Module Scratch
         Return folder
     End Function
 
+    ''' <summary>Fname as the image path dialog makes it: the folder, "\", the name without ".jpg".</summary>
+    Friend Function FrameName(ByVal folder As String) As String
+        Return folder & "\sky"
+    End Function
+
     ''' <summary>Points the camera stand-in (SXDOTNET_SCENE) at a scene of one even grey level.</summary>
     Friend Sub ShowScene(ByVal folder As String, ByVal level As Integer)
         For Each old In Directory.GetFiles(folder)

@@ -1,0 +1,88 @@
+Public Class SettingsTests
+
+    <Fact>
+    Public Sub SettingsComeBackAfterARestart()
+        Dim folder = Scratch.NewFolder()
+        Ui.Run(Sub()
+                   Dim form = StartUp.OpenMainForm()
+                   form.Fname = Scratch.FrameName(folder)
+                   form.OptionTab.SelectedTab = form.TabPage1
+                   form.Placeholdertextbox.Text = Path.Combine(folder, "closed.jpg")
+                   form.PlaceholderImage = form.Placeholdertextbox.Text
+                   form.TrackbarStretch.Value = 3
+                   Ui.Raise(form.TrackbarStretch, "OnScroll", EventArgs.Empty)
+                   form.InternetHostCheckbox.Checked = True
+                   form.HostnameTextBox.Text = "127.0.0.1:2121"
+                   form.Close()
+
+                   ' A restart reads the settings back from the file they were saved to, as a new MySettings does.
+                   Dim saved As New Global.SkyEye.My.MySettings()
+                   For Each setting As Configuration.SettingsProperty In saved.Properties
+                       Global.SkyEye.My.MySettings.Default(setting.Name) = saved(setting.Name)
+                   Next
+                   form = StartUp.OpenMainForm(keepSettings:=True)
+                   Try
+                       Assert.Equal(Scratch.FrameName(folder), form.Fname)
+                       Assert.Equal(Path.Combine(folder, "closed.jpg"), form.PlaceholderImage)
+                       Assert.Equal(Path.Combine(folder, "closed.jpg"), form.Placeholdertextbox.Text)
+                       Assert.Equal(3, form.TrackbarStretch.Value)
+                       Assert.Equal("3", form.Tracklbl.Text)
+                       Assert.Equal("127.0.0.1:2121", form.HostName)
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SentinelModeAndAlwaysOnStayExclusive()
+        Ui.Run(Sub()
+                   Dim form = StartUp.OpenMainForm()
+                   Try
+                       form.DaynightCheckbox.Checked = True
+                       Assert.False(form.AutoStartCheckbox.Checked)
+                       form.DaynightCheckbox.Checked = False
+                       Assert.True(form.DaynightCheckbox.Checked)
+                       form.AutoStartCheckbox.Checked = True
+                       Assert.False(form.DaynightCheckbox.Checked)
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AutoExposureLocksTheExposureTime()
+        Ui.Run(Sub()
+                   Dim form = StartUp.OpenMainForm()
+                   Try
+                       Assert.False(form.ExposureNumericUpDown.Enabled)
+                       Ui.Raise(form.AutoExposureCheckbox, "OnClick", EventArgs.Empty)
+                       Assert.False(form.AutoExposureCheckbox.Checked)
+                       Assert.True(form.ExposureNumericUpDown.Enabled)
+                       form.ExposureNumericUpDown.Value = 30
+                       Ui.Raise(form.AutoExposureCheckbox, "OnClick", EventArgs.Empty)
+                       Assert.False(form.ExposureNumericUpDown.Enabled)
+                       Assert.Equal(1D, form.ExposureNumericUpDown.Value)
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SensitivityLabelReadsAllAtTheSlidersEnd()
+        Ui.Run(Sub()
+                   Dim form = StartUp.OpenMainForm()
+                   Try
+                       Assert.Equal("200", form.AnomalySensitivityValueLabel.Text)
+                       form.SensitivityTrackbar.Value = 60
+                       Ui.Raise(form.SensitivityTrackbar, "OnScroll", EventArgs.Empty)
+                       Assert.Equal("All", form.AnomalySensitivityValueLabel.Text)
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+End Class
