@@ -795,7 +795,8 @@ skip1:
             End If
 
             'Load Dark Frame
-            DarkBitmap = New Bitmap(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\gallavex\skyeye_data\DarkFrame60.bmp")
+            ' GDI+ opens image files itself, past Mono's path mapping, so it is given "/" separators (Windows takes either).
+            DarkBitmap = New Bitmap((My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\gallavex\skyeye_data\DarkFrame60.bmp").Replace("\", "/"))
 
             'Set bmap2_Bitmap = live image
             bmap2_Bitmap = New Bitmap(bmap)

@@ -338,8 +338,9 @@ Partial Public Class Form1
             ' including errors in the placeholder, upload and StartExposure steps below.
             On Error Resume Next
             'Save both the numbered file and the current file to the Fname (upload folder).
-            bmap.Save(Fname & Str(ImageFileCounter) & ".jpg", jpgEncoder, myEncoderParameters)
-            bmap.Save(Fname & ".jpg", jpgEncoder, myEncoderParameters)
+            ' GDI+ opens image files itself, past Mono's path mapping, so it is given "/" separators (Windows takes either).
+            bmap.Save((Fname & Str(ImageFileCounter) & ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
+            bmap.Save((Fname & ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
 
         End If
 
@@ -347,7 +348,7 @@ Partial Public Class Form1
         If IncrementFilesOn = False And DaylightStop = False Then
 
             On Error Resume Next
-            bmap.Save(Fname & ".jpg", jpgEncoder, myEncoderParameters)
+            bmap.Save((Fname & ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
 
         End If
 
@@ -373,9 +374,9 @@ Partial Public Class Form1
             'Insert placeholder image during daylight
             'First look in the location given in the options tab
             If System.IO.File.Exists(PlaceholderImage) Then
-                Dim pic As New Bitmap(PlaceholderImage)
+                Dim pic As New Bitmap(PlaceholderImage.Replace("\", "/"))
                 On Error Resume Next
-                pic.Save(Fname & ".jpg", jpgEncoder, myEncoderParameters)
+                pic.Save((Fname & ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
                 MainPreviewWindow.Image = pic
                 Form3.Full_screen_Picture_Box.Image = pic
             End If
@@ -383,13 +384,13 @@ Partial Public Class Form1
             'Then Look in the application directory
             If Not System.IO.File.Exists(PlaceholderImage) Then
                 If System.IO.File.Exists(Application.StartupPath & "\Skyeye_Logo.jpg") Then
-                    Dim pic As New Bitmap(Application.StartupPath & "\Skyeye_Logo.jpg")
+                    Dim pic As New Bitmap((Application.StartupPath & "\Skyeye_Logo.jpg").Replace("\", "/"))
                     ' PlaceholderImage is repointed at the bundled logo, so later calls find it
                     ' directly. A Bitmap built from a file keeps that file locked while the bitmap
                     ' is alive.
                     PlaceholderImage = Application.StartupPath & "\Skyeye_Logo.jpg"
                     On Error Resume Next
-                    pic.Save(Fname & ".jpg", jpgEncoder, myEncoderParameters)
+                    pic.Save((Fname & ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
                     MainPreviewWindow.Image = pic
                     Form3.Full_screen_Picture_Box.Image = pic
                 End If
@@ -428,9 +429,9 @@ Partial Public Class Form1
 
         'Rewrite file without icons
         If System.IO.File.Exists(PlaceholderImage) Then
-            Dim pic As New Bitmap(PlaceholderImage)
+            Dim pic As New Bitmap(PlaceholderImage.Replace("\", "/"))
             On Error Resume Next
-            pic.Save(Fname & ".jpg", jpgEncoder, myEncoderParameters)
+            pic.Save((Fname & ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
             MainPreviewWindow.Image = pic
             Form3.Full_screen_Picture_Box.Image = pic
         End If
@@ -438,10 +439,10 @@ Partial Public Class Form1
         'Then Look in the application directory
         If Not System.IO.File.Exists(PlaceholderImage) Then
             If System.IO.File.Exists(Application.StartupPath & "\Skyeye_Logo.jpg") Then
-                Dim pic As New Bitmap(Application.StartupPath & "\Skyeye_Logo.jpg")
+                Dim pic As New Bitmap((Application.StartupPath & "\Skyeye_Logo.jpg").Replace("\", "/"))
                 PlaceholderImage = Application.StartupPath & "\Skyeye_Logo.jpg"
                 On Error Resume Next
-                pic.Save(Fname & ".jpg", jpgEncoder, myEncoderParameters)
+                pic.Save((Fname & ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
                 MainPreviewWindow.Image = pic
                 Form3.Full_screen_Picture_Box.Image = pic
             End If
@@ -557,7 +558,7 @@ Partial Public Class Form1
                     MainPreviewWindow.Image = bmap
 
                     'Save the acquired dark frames in the Mydocuments, gallavex /skyeye_data/darkframe and save a file called DarkFrame10, DarkFrame20, etc, to the bmap variable
-                    bmap.Save(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\gallavex\skyeye_data\DarkFrame" & DarkCounter & ".bmp")
+                    bmap.Save((My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\gallavex\skyeye_data\DarkFrame" & DarkCounter & ".bmp").Replace("\", "/"))
 
                     'increment darkcounter
                     DarkCounter = DarkCounter + 10

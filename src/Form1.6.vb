@@ -254,7 +254,8 @@ Partial Public Class Form1
                         ' Str puts a leading space before a non-negative number, so
                         ' FilenameOnly "sky" and frame 12 give "sky 12.jpg".
                         PathString = DetectionDirectory + "\" + FilenameOnly + Str(Filenumber) + ".jpg"
-                        PictureBox2.Load(PathString)
+                        ' GDI+ opens image files itself, past Mono's path mapping, so it is given "/" separators (Windows takes either).
+                        PictureBox2.Load(PathString.Replace("\", "/"))
                         ' Stops at MaxFileNumber - 1 because Detect_Anomaly also reads frame
                         ' Filenumber + 1.
                         If Filenumber >= MaxFileNumber - 1 Then
@@ -320,7 +321,7 @@ Partial Public Class Form1
         ' the scan is forced to its end, and a toggle of 2 makes Detect stop loading frames
         ' and show Paused.
         If File.Exists(PathDirectory + "\" + FilenameOnly + Str(Filenumber + 1) + ".jpg") Then
-            current_bmap = New Bitmap(PathDirectory + "\" + FilenameOnly + Str(Filenumber + 1) + ".jpg")
+            current_bmap = New Bitmap((PathDirectory + "\" + FilenameOnly + Str(Filenumber + 1) + ".jpg").Replace("\", "/"))
             AnomalyDisplayBitmap = current_bmap
         Else
             Filenumber = MaxFileNumber
@@ -329,11 +330,11 @@ Partial Public Class Form1
             Exit Sub
         End If
         If File.Exists(PathDirectory + "\" + FilenameOnly + Str(Filenumber) + ".jpg") Then
-            prev_bmap = New Bitmap(PathDirectory + "\" + FilenameOnly + Str(Filenumber) + ".jpg")
+            prev_bmap = New Bitmap((PathDirectory + "\" + FilenameOnly + Str(Filenumber) + ".jpg").Replace("\", "/"))
         Else
             ' Without a previous frame, the frame is compared with itself, and with a
             ' non-negative sensitivity nothing can be flagged.
-            prev_bmap = New Bitmap(PathDirectory + "\" + FilenameOnly + Str(Filenumber + 1) + ".jpg")
+            prev_bmap = New Bitmap((PathDirectory + "\" + FilenameOnly + Str(Filenumber + 1) + ".jpg").Replace("\", "/"))
         End If
 
         Dim pic As New Bitmap(current_bmap)
@@ -579,15 +580,15 @@ Partial Public Class Form1
             End If
 
             If IncrementFilesOn And Not DaylightStop Then
-                newbmap.Save(Fname + Str(ImageFileCounter) + ".jpg", jpgEncoder, myEncoderParameters)
-                newbmap.Save(Fname + ".jpg", jpgEncoder, myEncoderParameters)
+                newbmap.Save((Fname + Str(ImageFileCounter) + ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
+                newbmap.Save((Fname + ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
             End If
 
             ' Without incrementing, the numbered file is deleted and only the fixed-name
             ' Fname.jpg is kept.
             If Not IncrementFilesOn And Not DaylightStop Then
                 My.Computer.FileSystem.DeleteFile(Fname + Str(ImageFileCounter) + ".jpg")
-                newbmap.Save(Fname + ".jpg", jpgEncoder, myEncoderParameters)
+                newbmap.Save((Fname + ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
             End If
 
 
@@ -709,13 +710,13 @@ Partial Public Class Form1
             myEncoderParameters.Param(0) = myEncoderParameter
 
             If IncrementFilesOn And Not DaylightStop Then
-                newbmap.Save(Fname + Str(ImageFileCounter) + ".jpg", jpgEncoder, myEncoderParameters)
-                newbmap.Save(Fname + ".jpg", jpgEncoder, myEncoderParameters)
+                newbmap.Save((Fname + Str(ImageFileCounter) + ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
+                newbmap.Save((Fname + ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
             End If
 
             If Not IncrementFilesOn And Not DaylightStop Then
                 My.Computer.FileSystem.DeleteFile(Fname + Str(ImageFileCounter) + ".jpg")
-                newbmap.Save(Fname + ".jpg", jpgEncoder, myEncoderParameters)
+                newbmap.Save((Fname + ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
             End If
 
         End If

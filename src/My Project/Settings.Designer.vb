@@ -390,7 +390,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("40")> _
         Public Property exp_Thrshld() As Decimal
             Get
                 Return CType(Me("exp_Thrshld"), Decimal)
