@@ -88,7 +88,7 @@ Public Class CameraTests
                            Assert.Equal("Idle", form.CameraStatusLabel.Text)
                            Assert.False(form.DarkEnough)
                            Assert.True(Scratch.SameColour(Global.SkyEye.My.Resources.Heater_Off, form.X10Toggle.Image))
-                           Using frame As New Bitmap(form.Fname & ".jpg")
+                           Using frame As New Bitmap(Path.Combine(folder, "sky.jpg"))
                                Assert.Equal(New Size(320, 240), frame.Size)
                            End Using
                            form.TimerFileDelete.Interval = 100

@@ -31,17 +31,18 @@ Friend Module FtpHost
         Dim port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
         probe.Stop()
                 ' The server is stopped when the tests' process ends and its standard input closes.
-        server = Process.Start(New ProcessStartInfo("/bin/sh", String.Format("-c ""/usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p {0} -w -d {1} -u {2} -P {3} >/dev/null 2>&1 & cat >/dev/null; kill $!""", port, rootFolder, User, Secret)) With {.UseShellExecute = False, .RedirectStandardInput = True})
+        server = Process.Start(New ProcessStartInfo("/bin/sh", String.Format("-c ""/usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p {0} -w -d {1} -u {2} -P {3} >/dev/null 2>&1 & cat >/dev/null; kill $!""", port, rootFolder, User, Secret)) With {.UseShellExecute = False, .RedirectStandardInput = True, .WorkingDirectory = rootFolder})
         hostAndPort = "127.0.0.1:" & port
-        Ui.WaitFor(Function()
-                       Try
-                           Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
-                               Return True
-                           End Using
-                       Catch ex As Net.Sockets.SocketException
-                           Return False
-                       End Try
-                   End Function, 20)
+        For attempt = 1 To 200
+            Try
+                Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
+                    Exit Sub
+                End Using
+            Catch ex As Net.Sockets.SocketException
+                Thread.Sleep(100)
+            End Try
+        Next
+        Throw New TimeoutException("The FTP server did not start")
     End Sub
 
     ''' <summary>Enters the host's credentials and clicks Connect on the Settings tab, as a user does.</summary>

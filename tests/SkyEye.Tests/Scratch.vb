@@ -25,6 +25,15 @@ Friend Module Scratch
         Environment.SetEnvironmentVariable("SXDOTNET_SCENE", folder)
     End Sub
 
+    ''' <summary>A 24-bit frame as the camera code builds it, every pixel at the given grey level.</summary>
+    Friend Function GreyFrame(ByVal width As Integer, ByVal height As Integer, ByVal level As Integer) As Bitmap
+        Dim frame As New Bitmap(width, height, Imaging.PixelFormat.Format24bppRgb)
+        Using g = Graphics.FromImage(frame)
+            g.Clear(Color.FromArgb(level, level, level))
+        End Using
+        Return frame
+    End Function
+
     ''' <summary>Whether two pictures have the same colour at their top left pixel.</summary>
     Friend Function SameColour(ByVal a As Image, ByVal b As Image) As Boolean
         Return CType(a, Bitmap).GetPixel(0, 0) = CType(b, Bitmap).GetPixel(0, 0)

@@ -7,11 +7,14 @@
 Friend Module Ui
     Private uiThread As Thread
     Private marshal As Control
+    Private uiFailure As Exception
 
     Friend Sub Run(ByVal body As Action)
         If uiThread Is Nothing Then
             Dim ready As New ManualResetEvent(False)
             uiThread = New Thread(Sub()
+                                      ' An exception from an event handler fails the test rather than opening Mono's error dialog.
+                                      AddHandler Application.ThreadException, Sub(sender, e) uiFailure = e.Exception
                                       marshal = New Control()
                                       marshal.CreateControl()
                                       ready.Set()
@@ -23,6 +26,7 @@ Friend Module Ui
             ready.WaitOne()
         End If
         Dim failure As Exception = Nothing
+        uiFailure = Nothing
         marshal.Invoke(New MethodInvoker(Sub()
                                              Try
                                                  body()
@@ -30,6 +34,7 @@ Friend Module Ui
                                                  failure = ex
                                              End Try
                                          End Sub))
+        If failure Is Nothing Then failure = uiFailure
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -42,6 +47,31 @@ Friend Module Ui
             Thread.Sleep(10)
         Loop
     End Sub
+
+    ''' <summary>
+    ''' Runs the action, answering with OK the message box it shows; returns the box's text, or
+    ''' Nothing when none was shown.
+    ''' </summary>
+    Friend Function AnswerMessageBox(ByVal action As Action) As String
+        Dim text As String = Nothing
+        Dim watcher As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler watcher.Tick, Sub()
+                                     For Each open As Form In Application.OpenForms
+                                         If open.GetType().Name = "MessageBoxForm" Then
+                                             text = CStr(open.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(open))
+                                             open.DialogResult = DialogResult.OK
+                                             Exit For
+                                         End If
+                                     Next
+                                 End Sub
+        watcher.Start()
+        Try
+            action()
+        Finally
+            watcher.Dispose()
+        End Try
+        Return text
+    End Function
 
     ''' <summary>Raises a control's event as a user's action does, through its protected On... method.</summary>
     Friend Sub Raise(ByVal target As Object, ByVal onMethod As String, ByVal e As EventArgs)
