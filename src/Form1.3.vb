@@ -140,6 +140,8 @@ Partial Public Class Form1
                 Exit Sub
             End If
 
+            ' A new exposure is not aborted, whatever a Stop left in the flag.
+            abortExposure = False
             cameraImageData(selectedCamera).camHandle = camHandles(selectedCamera)
             cameraImageData(selectedCamera).flags = 3
             cameraImageData(selectedCamera).xBin = 1
