@@ -17,6 +17,20 @@ Public Class CameraTests
     End Sub
 
     <Fact>
+    Public Sub StartWithoutACameraAsksToCheckTheConnections()
+        Ui.Run(Sub()
+                   Dim form = StartUp.OpenMainForm()
+                   Try
+                       form.DaynightCheckbox.Checked = True
+                       Assert.Equal("Check camera connections", Ui.AnswerMessageBox(Sub() form.Startbtn.PerformClick()))
+                       Assert.False(form.timerExp.Enabled)
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AlwaysOnSavesEachFrameAndANumberedCopy()
         Dim folder = Scratch.NewFolder()
         Ui.Run(Sub()
@@ -112,7 +126,7 @@ Public Class CameraTests
     End Sub
 
     <Fact>
-    Public Sub StartExposureHonoursTheDelayAndDoesNothingWhileExposingOrAfterStop()
+    Public Sub StartExposureHonoursTheDelayAndDoesNothingWhileExposingOrAfterStopUntilStartedAgain()
         Ui.Run(Sub()
                    Dim form = StartUp.OpenMainForm()
                    Try
@@ -138,6 +152,10 @@ Public Class CameraTests
                        Assert.False(form.timerExp.Enabled)
                        form.StartExposure()
                        Assert.False(form.ExposureTimeDelay.Enabled Or form.timerExp.Enabled Or form.BackgroundWorker1.IsBusy)
+
+                       ' Start again after Stop: the next frame is exposed and saved.
+                       form.Startbtn.PerformClick()
+                       Ui.WaitFor(Function() form.ImageFileCounter >= 1, 10)
                    Finally
                        form.Close()
                    End Try

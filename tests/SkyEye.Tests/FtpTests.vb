@@ -45,4 +45,30 @@ Public Class FtpTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ConnectToAPortWhereNoHostAnswersSaysCheckSettings()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim closedPort = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Ui.Run(Sub()
+                   Dim form = StartUp.OpenMainForm()
+                   Try
+                       form.OptionTab.SelectedTab = form.TabPage1
+                       form.InternetHostCheckbox.Checked = True
+                       form.HostnameTextBox.Text = "127.0.0.1:" & closedPort
+                       form.UsernameTextBox.Text = FtpHost.User
+                       form.PasswordTextBox.Text = FtpHost.Secret
+                       form.WebHostTestbtn.PerformClick()
+                       Global.SkyEye.My.MyProject.Forms.Form2.Close()
+                       Ui.WaitFor(Function() form.WebserverResponseLabel.Text = "Check settings")
+                       Assert.Equal("Not Connected", form.WebServerStatusLabel.Text)
+                       Assert.False(form.HostConnected)
+                       Assert.Equal("Connect", form.WebHostTestbtn.Text)
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
 End Class

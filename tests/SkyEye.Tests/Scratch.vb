@@ -11,14 +11,15 @@ Friend Module Scratch
         Return folder & "\sky"
     End Function
 
-    ''' <summary>Points the camera stand-in (SXDOTNET_SCENE) at a scene of one even grey level.</summary>
-    Friend Sub ShowScene(ByVal folder As String, ByVal level As Integer)
+    ''' <summary>Points the camera stand-in (SXDOTNET_SCENE) at a scene of one even grey level, with a bright star where one is given.</summary>
+    Friend Sub ShowScene(ByVal folder As String, ByVal level As Integer, Optional ByVal star As Rectangle = Nothing)
         For Each old In Directory.GetFiles(folder)
             File.Delete(old)
         Next
-        Using scene As New Bitmap(64, 48)
+        Using scene As New Bitmap(1392, 1040)
             Using g = Graphics.FromImage(scene)
                 g.Clear(Color.FromArgb(level, level, level))
+                g.FillRectangle(Brushes.White, star)
             End Using
             scene.Save(Path.Combine(folder, "sky.png"), Imaging.ImageFormat.Png)
         End Using
