@@ -13,6 +13,9 @@ Public Class SettingsTests
                    Ui.Raise(form.TrackbarStretch, "OnScroll", EventArgs.Empty)
                    form.InternetHostCheckbox.Checked = True
                    form.HostnameTextBox.Text = "127.0.0.1:2121"
+                   form.UsernameTextBox.Text = "skyeye"
+                   form.PasswordTextBox.Text = "night-sky"
+                   form.ServerPathTextBox.Text = "ftp://127.0.0.1:2121/sky.jpg"
                    form.Close()
 
                    ' A restart reads the settings back from the file they were saved to, as a new MySettings does.
@@ -28,6 +31,30 @@ Public Class SettingsTests
                        Assert.Equal(3, form.TrackbarStretch.Value)
                        Assert.Equal("3", form.Tracklbl.Text)
                        Assert.Equal("127.0.0.1:2121", form.HostName)
+                       Assert.Equal("skyeye", form.Username)
+                       Assert.Equal("night-sky", form.Password)
+                       Assert.Equal("ftp://127.0.0.1:2121/sky.jpg", form.TargetPath)
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AutoStartConnectsTheCameraAndStartsCaptureAtStart()
+        Dim folder = Scratch.NewFolder()
+        Ui.Run(Sub()
+                   StartUp.OpenMainForm().Close()
+                   Global.SkyEye.My.MySettings.Default.AutoStart = True
+                   Global.SkyEye.My.MySettings.Default.alwaysoncheckbox = True
+                   Global.SkyEye.My.MySettings.Default.sentinelbox = False
+                   Global.SkyEye.My.MySettings.Default.fname_ = Scratch.FrameName(folder)
+                   Dim form = StartUp.OpenMainForm(keepSettings:=True)
+                   Try
+                       Assert.True(form.CameraConnected)
+                       Assert.Equal("Stop", form.Startbtn.Text)
+                       Ui.WaitFor(Function() File.Exists(Path.Combine(folder, "sky 1.jpg")))
+                       form.Startbtn.PerformClick()
                    Finally
                        form.Close()
                    End Try

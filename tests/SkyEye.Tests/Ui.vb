@@ -73,6 +73,29 @@ Friend Module Ui
         Return text
     End Function
 
+    ''' <summary>
+    ''' Runs the action, answering the file dialog it opens with the given file, as a user types the
+    ''' name into Mono's dialog and clicks its Open or Save button.
+    ''' </summary>
+    Friend Sub AnswerFileDialog(ByVal dialog As FileDialog, ByVal file As String, ByVal action As Action)
+        Dim field = Function(name As String) GetType(FileDialog).GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dialog)
+        Dim watcher As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler watcher.Tick, Sub()
+                                     Dim shown = CType(field("form"), Form)
+                                     If shown IsNot Nothing AndAlso shown.Visible Then
+                                         watcher.Stop()
+                                         CType(field("fileNameComboBox"), ComboBox).Text = file
+                                         CType(field("openSaveButton"), Button).PerformClick()
+                                     End If
+                                 End Sub
+        watcher.Start()
+        Try
+            action()
+        Finally
+            watcher.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>Raises a control's event as a user's action does, through its protected On... method.</summary>
     Friend Sub Raise(ByVal target As Object, ByVal onMethod As String, ByVal e As EventArgs)
         target.GetType().GetMethod(onMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, New Object() {e})
