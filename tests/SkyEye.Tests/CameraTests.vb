@@ -98,7 +98,11 @@ Public Class CameraTests
                            ' Day: after three bright frames the camera idles, the heater goes off, and the
                            ' placeholder is saved as the frame and uploaded.
                            Scratch.ShowScene(scene, 255)
+                           Dim lastNight = form.ImageFileCounter
                            Ui.WaitFor(Function() form.DaylightStop)
+                           ' The first two bright frames are still saved; the third idles.
+                           Assert.True(File.Exists(Path.Combine(folder, "sky " & lastNight + 2 & ".jpg")))
+                           Assert.False(File.Exists(Path.Combine(folder, "sky " & lastNight + 3 & ".jpg")))
                            Assert.Equal("Idle", form.CameraStatusLabel.Text)
                            Assert.False(form.DarkEnough)
                            Assert.True(Scratch.SameColour(Global.SkyEye.My.Resources.Heater_Off, form.X10Toggle.Image))
