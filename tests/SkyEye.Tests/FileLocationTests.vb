@@ -3,17 +3,13 @@ Public Class FileLocationTests
     <Fact>
     Public Sub ImagePathDialogDropsTheFrameNumberFromAChosenFrame()
         Dim folder = Scratch.NewFolder()
-        Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
-                   Try
-                       form.OptionTab.SelectedTab = form.TabPage1
-                       Ui.AnswerFileDialog(form.sfdImage, Path.Combine(folder, "sky 12.jpg"), Sub() form.ImagePathButton.PerformClick())
-                       Assert.Equal(folder & "\sky", form.Fname)
-                       Assert.Equal(folder & "\sky.jpg", form.ImagePathTextbox.Text)
-                   Finally
-                       form.Close()
-                   End Try
-               End Sub)
+        StartUp.WithMainForm(
+            Sub(form)
+                form.OptionTab.SelectedTab = form.TabPage1
+                Ui.AnswerFileDialog(form.sfdImage, Path.Combine(folder, "sky 12.jpg"), Sub() form.ImagePathButton.PerformClick())
+                Assert.Equal(folder & "\sky", form.Fname)
+                Assert.Equal(folder & "\sky.jpg", form.ImagePathTextbox.Text)
+            End Sub)
     End Sub
 
     <Fact>
@@ -23,17 +19,13 @@ Public Class FileLocationTests
         Using picture = Scratch.GreyFrame(32, 24, 50)
             picture.Save(placeholder, Imaging.ImageFormat.Jpeg)
         End Using
-        Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
-                   Try
-                       form.OptionTab.SelectedTab = form.TabPage1
-                       Ui.AnswerFileDialog(form.PlaceholderDialog, placeholder, Sub() form.Placeholdebtn.PerformClick())
-                       Assert.Equal(placeholder, form.PlaceholderImage)
-                       Assert.Equal(placeholder, form.Placeholdertextbox.Text)
-                   Finally
-                       form.Close()
-                   End Try
-               End Sub)
+        StartUp.WithMainForm(
+            Sub(form)
+                form.OptionTab.SelectedTab = form.TabPage1
+                Ui.AnswerFileDialog(form.PlaceholderDialog, placeholder, Sub() form.Placeholdebtn.PerformClick())
+                Assert.Equal(placeholder, form.PlaceholderImage)
+                Assert.Equal(placeholder, form.Placeholdertextbox.Text)
+            End Sub)
     End Sub
 
 End Class

@@ -48,81 +48,69 @@ Public Class ImageTests
 
     <Fact>
     Public Sub BrightnessAndContrastSlidersAdjustTheShownFrameAndResetRestoresIt()
-        Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
-                   Try
-                       form.bmap = Scratch.GreyFrame(40, 30, 100)
-                       form.OptionTab.SelectedTab = form.TabPage4
-                       form.TBarContrast.Value = 150
-                       Ui.Raise(form.TBarContrast, "OnScroll", EventArgs.Empty)
-                       form.TBarBrightness.Value = 10
-                       Ui.Raise(form.TBarBrightness, "OnScroll", EventArgs.Empty)
-                       Assert.Equal("1.5", form.lblContrast.Text)
-                       Assert.Equal("0.1", form.lblBrightness.Text)
-                       ' 100 / 255 * 1.5 + 0.1 = 0.69 of full scale, about 175.
-                       Assert.InRange(CType(form.MainPreviewWindow.Image, Bitmap).GetPixel(5, 5).G, 174, 177)
-                       Assert.Same(form.MainPreviewWindow.Image, Global.SkyEye.My.MyProject.Forms.Form3.Full_screen_Picture_Box.Image)
+        StartUp.WithMainForm(
+            Sub(form)
+                form.bmap = Scratch.GreyFrame(40, 30, 100)
+                form.OptionTab.SelectedTab = form.TabPage4
+                form.TBarContrast.Value = 150
+                Ui.Raise(form.TBarContrast, "OnScroll", EventArgs.Empty)
+                form.TBarBrightness.Value = 10
+                Ui.Raise(form.TBarBrightness, "OnScroll", EventArgs.Empty)
+                Assert.Equal("1.5", form.lblContrast.Text)
+                Assert.Equal("0.1", form.lblBrightness.Text)
+                ' 100 / 255 * 1.5 + 0.1 = 0.69 of full scale, about 175.
+                Assert.InRange(CType(form.MainPreviewWindow.Image, Bitmap).GetPixel(5, 5).G, 174, 177)
+                Assert.Same(form.MainPreviewWindow.Image, Global.SkyEye.My.MyProject.Forms.Form3.Full_screen_Picture_Box.Image)
 
-                       form.btnReset.PerformClick()
-                       Assert.Equal(100, form.TBarContrast.Value)
-                       Assert.Equal(0, form.TBarBrightness.Value)
-                       Assert.Equal(100, CInt(CType(form.MainPreviewWindow.Image, Bitmap).GetPixel(5, 5).G))
-                   Finally
-                       form.Close()
-                   End Try
-               End Sub)
+                form.btnReset.PerformClick()
+                Assert.Equal(100, form.TBarContrast.Value)
+                Assert.Equal(0, form.TBarBrightness.Value)
+                Assert.Equal(100, CInt(CType(form.MainPreviewWindow.Image, Bitmap).GetPixel(5, 5).G))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub StretchFollowsThePowerCurveAndDarkenSubtractsItsOffset()
-        Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
-                   Try
-                       form.TrackbarStretch.Value = 3
-                       form.bmap = Scratch.GreyFrame(40, 30, 100)
-                       form.bmap.SetPixel(0, 0, Color.FromArgb(4, 4, 4))
-                       form.StretchImage()
-                       Assert.Equal(CInt(9 * 100 ^ 0.6), CInt(form.bmap.GetPixel(5, 5).G))
-                       Assert.Equal(4, CInt(form.bmap.GetPixel(0, 0).G))
+        StartUp.WithMainForm(
+            Sub(form)
+                form.TrackbarStretch.Value = 3
+                form.bmap = Scratch.GreyFrame(40, 30, 100)
+                form.bmap.SetPixel(0, 0, Color.FromArgb(4, 4, 4))
+                form.StretchImage()
+                Assert.Equal(CInt(9 * 100 ^ 0.6), CInt(form.bmap.GetPixel(5, 5).G))
+                Assert.Equal(4, CInt(form.bmap.GetPixel(0, 0).G))
 
-                       form.ckbxDarken.Checked = True
-                       form.bmap = Scratch.GreyFrame(40, 30, 100)
-                       form.StretchImage()
-                       Assert.Equal(CInt(9 * 100 ^ 0.6 - 19), CInt(form.bmap.GetPixel(5, 5).G))
-                   Finally
-                       form.Close()
-                   End Try
-               End Sub)
+                form.ckbxDarken.Checked = True
+                form.bmap = Scratch.GreyFrame(40, 30, 100)
+                form.StretchImage()
+                Assert.Equal(CInt(9 * 100 ^ 0.6 - 19), CInt(form.bmap.GetPixel(5, 5).G))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub DateStampIsWrittenOnTheSavedFrame()
         Dim folder = Scratch.NewFolder()
-        Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
-                   Try
-                       form.Fname = Scratch.FrameName(folder)
-                       form.StopExposure = 2
-                       form.IncrementFilesCheckbox.Checked = False
-                       Dim brightest = Function()
-                                           Using saved As New Bitmap(Path.Combine(folder, "sky.jpg"))
-                                               Return Enumerable.Range(0, 300).Max(Function(x) Enumerable.Range(954, 80).Max(Function(y) CInt(saved.GetPixel(x, y).G)))
-                                           End Using
-                                       End Function
+        StartUp.WithMainForm(
+            Sub(form)
+                form.Fname = Scratch.FrameName(folder)
+                form.StopExposure = 2
+                form.IncrementFilesCheckbox.Checked = False
+                Dim brightest = Function()
+                                    Using saved As New Bitmap(Path.Combine(folder, "sky.jpg"))
+                                        Return Enumerable.Range(0, 300).Max(Function(x) Enumerable.Range(954, 80).Max(Function(y) CInt(saved.GetPixel(x, y).G)))
+                                    End Using
+                                End Function
 
-                       form.bmap = Scratch.GreyFrame(1392, 1040, 0)
-                       form.Save_Image()
-                       Assert.True(brightest() > 150)
+                form.bmap = Scratch.GreyFrame(1392, 1040, 0)
+                form.Save_Image()
+                Assert.True(brightest() > 150)
 
-                       Ui.Raise(form.DateStampCheckbox, "OnClick", EventArgs.Empty)
-                       Assert.False(form.DateStampOn)
-                       form.bmap = Scratch.GreyFrame(1392, 1040, 0)
-                       form.Save_Image()
-                       Assert.True(brightest() < 30)
-                   Finally
-                       form.Close()
-                   End Try
-               End Sub)
+                Ui.Raise(form.DateStampCheckbox, "OnClick", EventArgs.Empty)
+                Assert.False(form.DateStampOn)
+                form.bmap = Scratch.GreyFrame(1392, 1040, 0)
+                form.Save_Image()
+                Assert.True(brightest() < 30)
+            End Sub)
     End Sub
 
 End Class

@@ -63,53 +63,41 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub SentinelModeAndAlwaysOnStayExclusive()
-        Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
-                   Try
-                       form.DaynightCheckbox.Checked = True
-                       Assert.False(form.AutoStartCheckbox.Checked)
-                       form.DaynightCheckbox.Checked = False
-                       Assert.True(form.DaynightCheckbox.Checked)
-                       form.AutoStartCheckbox.Checked = True
-                       Assert.False(form.DaynightCheckbox.Checked)
-                   Finally
-                       form.Close()
-                   End Try
-               End Sub)
+        StartUp.WithMainForm(
+            Sub(form)
+                form.DaynightCheckbox.Checked = True
+                Assert.False(form.AutoStartCheckbox.Checked)
+                form.DaynightCheckbox.Checked = False
+                Assert.True(form.DaynightCheckbox.Checked)
+                form.AutoStartCheckbox.Checked = True
+                Assert.False(form.DaynightCheckbox.Checked)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub AutoExposureLocksTheExposureTime()
-        Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
-                   Try
-                       Assert.False(form.ExposureNumericUpDown.Enabled)
-                       Ui.Raise(form.AutoExposureCheckbox, "OnClick", EventArgs.Empty)
-                       Assert.False(form.AutoExposureCheckbox.Checked)
-                       Assert.True(form.ExposureNumericUpDown.Enabled)
-                       form.ExposureNumericUpDown.Value = 30
-                       Ui.Raise(form.AutoExposureCheckbox, "OnClick", EventArgs.Empty)
-                       Assert.False(form.ExposureNumericUpDown.Enabled)
-                       Assert.Equal(1D, form.ExposureNumericUpDown.Value)
-                   Finally
-                       form.Close()
-                   End Try
-               End Sub)
+        StartUp.WithMainForm(
+            Sub(form)
+                Assert.False(form.ExposureNumericUpDown.Enabled)
+                Ui.Raise(form.AutoExposureCheckbox, "OnClick", EventArgs.Empty)
+                Assert.False(form.AutoExposureCheckbox.Checked)
+                Assert.True(form.ExposureNumericUpDown.Enabled)
+                form.ExposureNumericUpDown.Value = 30
+                Ui.Raise(form.AutoExposureCheckbox, "OnClick", EventArgs.Empty)
+                Assert.False(form.ExposureNumericUpDown.Enabled)
+                Assert.Equal(1D, form.ExposureNumericUpDown.Value)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub SensitivityLabelReadsAllAtTheSlidersEnd()
-        Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
-                   Try
-                       Assert.Equal("200", form.AnomalySensitivityValueLabel.Text)
-                       form.SensitivityTrackbar.Value = 60
-                       Ui.Raise(form.SensitivityTrackbar, "OnScroll", EventArgs.Empty)
-                       Assert.Equal("All", form.AnomalySensitivityValueLabel.Text)
-                   Finally
-                       form.Close()
-                   End Try
-               End Sub)
+        StartUp.WithMainForm(
+            Sub(form)
+                Assert.Equal("200", form.AnomalySensitivityValueLabel.Text)
+                form.SensitivityTrackbar.Value = 60
+                Ui.Raise(form.SensitivityTrackbar, "OnScroll", EventArgs.Empty)
+                Assert.Equal("All", form.AnomalySensitivityValueLabel.Text)
+            End Sub)
     End Sub
 
 End Class

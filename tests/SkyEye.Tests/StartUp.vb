@@ -25,6 +25,18 @@ Friend Class StartUp
         Return form
     End Function
 
+    ''' <summary>Runs the body on the UI thread with Form1 opened as the program opens it, and closes it after.</summary>
+    Friend Shared Sub WithMainForm(ByVal body As Action(Of Global.SkyEye.Form1))
+        Ui.Run(Sub()
+                   Dim form = OpenMainForm()
+                   Try
+                       body(form)
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+
     ''' <summary>What the program logged since the form was opened.</summary>
     Friend Shared Function LoggedErrors() As String
         Return If(File.Exists(ErrorLog), File.ReadAllText(ErrorLog), "")
