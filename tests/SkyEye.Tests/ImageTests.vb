@@ -18,32 +18,31 @@ Public Class ImageTests
                            Next
                            Return frame
                        End Function
-        Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
-                   Try
-                       form.Fname = Scratch.FrameName(Scratch.NewFolder())
-                       form.StopExposure = 2
-                       form.AutoExposureCheckbox.Checked = False
-                       form.DarkFrameCheckBox.Checked = True
-                       form.ExposureNumericUpDown.Value = 5
-                       form.bmap = gradient()
-                       form.Process_Image()
+        Try
+            StartUp.WithMainForm(
+                Sub(form)
+                    form.Fname = Scratch.FrameName(Scratch.NewFolder())
+                    form.StopExposure = 2
+                    form.AutoExposureCheckbox.Checked = False
+                    form.DarkFrameCheckBox.Checked = True
+                    form.ExposureNumericUpDown.Value = 5
+                    form.bmap = gradient()
+                    form.Process_Image()
 
-                       Assert.Equal(76, CInt(form.bmap.GetPixel(20, 10).G))
-                       Assert.Equal(84, CInt(form.bmap.GetPixel(21, 10).G))
-                       Assert.Equal(78, form.ADU_Average)
-                       Assert.Equal("78", form.AduValueLabel.Text)
+                    Assert.Equal(76, CInt(form.bmap.GetPixel(20, 10).G))
+                    Assert.Equal(84, CInt(form.bmap.GetPixel(21, 10).G))
+                    Assert.Equal(78, form.ADU_Average)
+                    Assert.Equal("78", form.AduValueLabel.Text)
 
-                       form.ExposureNumericUpDown.Value = 4
-                       form.bmap = gradient()
-                       form.Process_Image()
-                       Assert.Equal(80, CInt(form.bmap.GetPixel(20, 10).G))
-                   Finally
-                       form.Close()
-                       File.Delete(Path.Combine(StartUp.DataFolder, "DarkFrame10.bmp"))
-                       File.Delete(Path.Combine(StartUp.DataFolder, "DarkFrame60.bmp"))
-                   End Try
-               End Sub)
+                    form.ExposureNumericUpDown.Value = 4
+                    form.bmap = gradient()
+                    form.Process_Image()
+                    Assert.Equal(80, CInt(form.bmap.GetPixel(20, 10).G))
+                End Sub)
+        Finally
+            File.Delete(Path.Combine(StartUp.DataFolder, "DarkFrame10.bmp"))
+            File.Delete(Path.Combine(StartUp.DataFolder, "DarkFrame60.bmp"))
+        End Try
     End Sub
 
     <Fact>
