@@ -340,7 +340,7 @@ Partial Public Class Form1
         Dim pic As New Bitmap(current_bmap)
 
         Dim rect As New Rectangle(0, 0, pic.Width, pic.Height)
-        Dim bmpData As Imaging.BitmapData = pic.LockBits(rect, System.Drawing.Imaging.ImageLockMode.ReadWrite, pic.PixelFormat)
+        Dim bmpData As Imaging.BitmapData = pic.LockBits(rect, System.Drawing.Imaging.ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb)
         Dim ptr As IntPtr = bmpData.Scan0
         ' Abs is needed because Stride is negative for bottom-up bitmaps. Rows are padded to a
         ' multiple of 4 bytes: 641 pixels at 24 bits take 1923 bytes, stored in a 1924-byte
@@ -352,7 +352,7 @@ Partial Public Class Form1
         Dim prevp As New Bitmap(prev_bmap)
 
         Dim rectp As New Rectangle(0, 0, prevp.Width, prevp.Height)
-        Dim bmpDatap As Imaging.BitmapData = prevp.LockBits(rectp, System.Drawing.Imaging.ImageLockMode.ReadWrite, prevp.PixelFormat)
+        Dim bmpDatap As Imaging.BitmapData = prevp.LockBits(rectp, System.Drawing.Imaging.ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb)
         Dim ptrp As IntPtr = bmpDatap.Scan0
         Dim numBytesp As Integer = Abs(bmpDatap.Stride) * prevp.Height
         Dim rgbValuesp(numBytesp - 1) As Byte
@@ -623,7 +623,7 @@ Partial Public Class Form1
 
         Dim pic As New Bitmap(current_bmap)
         Dim rect As New Rectangle(0, 0, pic.Width, pic.Height)
-        Dim bmpData As Imaging.BitmapData = pic.LockBits(rect, System.Drawing.Imaging.ImageLockMode.ReadWrite, pic.PixelFormat)
+        Dim bmpData As Imaging.BitmapData = pic.LockBits(rect, System.Drawing.Imaging.ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb)
         Dim ptr As IntPtr = bmpData.Scan0
         Dim numBytes As Integer = Abs(bmpData.Stride) * pic.Height
         Dim rgbValues1(numBytes - 1) As Byte
@@ -631,7 +631,7 @@ Partial Public Class Form1
 
         Dim prevp As New Bitmap(prev_bmap)
         Dim rectp As New Rectangle(0, 0, prevp.Width, prevp.Height)
-        Dim bmpDatap As Imaging.BitmapData = prevp.LockBits(rectp, System.Drawing.Imaging.ImageLockMode.ReadWrite, prevp.PixelFormat)
+        Dim bmpDatap As Imaging.BitmapData = prevp.LockBits(rectp, System.Drawing.Imaging.ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb)
         Dim ptrp As IntPtr = bmpDatap.Scan0
         Dim numBytesp As Integer = Abs(bmpDatap.Stride) * prevp.Height
         Dim rgbValuesp(numBytesp - 1) As Byte

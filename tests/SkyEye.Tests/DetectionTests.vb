@@ -9,7 +9,7 @@ Public Class DetectionTests
         Dim folder = Scratch.NewFolder()
         Dim anomalies = Path.Combine(folder, "anomalies")
         Dim scene = Scratch.NewFolder()
-        Scratch.ShowScene(scene, 0)
+        Scratch.ShowScene(scene, 10)
         Try
             StartUp.WithMainForm(
                 Sub(form)
@@ -22,14 +22,19 @@ Public Class DetectionTests
                     form.Startbtn.PerformClick()
                     Ui.WaitFor(Function() form.ImageFileCounter >= 2)
                     Assert.False(Directory.Exists(anomalies))
+                    ' Saved as the sky looks: no stripes.
+                    Using saved As New Bitmap(Path.Combine(folder, "sky 2.jpg"))
+                        Assert.All(Enumerable.Range(10, 300), Sub(x) Assert.InRange(saved.GetPixel(x, 300).G, 20, 60))
+                    End Using
 
                     ' A star appears in the third frame.
-                    Scratch.ShowScene(scene, 0, New Rectangle(700, 500, 6, 6))
+                    Scratch.ShowScene(scene, 10, New Rectangle(700, 500, 6, 6))
                     Ui.WaitFor(Function() form.ImageFileCounter >= 3)
                     Assert.Equal(New String() {"anomaly 1.jpg"}, Directory.GetFiles(anomalies).Select(Function(f) Path.GetFileName(f)).ToArray())
                     Assert.Equal(File.ReadAllBytes(Path.Combine(folder, "sky 3.jpg")), File.ReadAllBytes(Path.Combine(anomalies, "anomaly 1.jpg")))
                     Assert.Equal("Obj:", form.MainObjectLabel.Text)
                     Assert.Matches("^x=\d+   y=\d+$", form.MainDetectionLocLabel.Text)
+                    Assert.InRange(form.pixel_x, 700, 706)
                     Dim shown = CType(form.MainPreviewWindow.Image, Bitmap)
                     Assert.True(IsRed(shown.GetPixel(form.pixel_x + 75, form.pixel_y)) Or IsRed(shown.GetPixel(form.pixel_x - 75, form.pixel_y)))
                     form.Startbtn.PerformClick()
@@ -78,8 +83,7 @@ Public Class DetectionTests
                 form.Detection_Button.PerformClick()
                 Dim location = Text.RegularExpressions.Regex.Match(form.DetectionLocationLabel.Text, "^x=(\d+)  y=(\d+)$")
                 Assert.True(location.Success, form.DetectionLocationLabel.Text)
-                ' The scan reads the frames as 32-bit pixels and counts x in threes of bytes: 4 / 3 of the pixel.
-                Assert.InRange(CInt(location.Groups(1).Value), CInt(200 * 4 / 3 / 3.35), CInt(206 * 4 / 3 / 3.35))
+                Assert.InRange(CInt(location.Groups(1).Value), CInt(200 / 3.35), CInt(206 / 3.35))
                 Assert.InRange(CInt(location.Groups(2).Value), CInt(120 / 3.38), CInt(126 / 3.38))
                 Assert.Equal("Start", form.Detection_Button.Text)
                 Assert.Equal("Idle", form.DetectionStatusLabel.Text)
