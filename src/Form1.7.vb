@@ -368,8 +368,8 @@ ErrHnd:
 
             End If
 
-            If My.Computer.FileSystem.DirectoryExists(GlobalDirectoryName & "TempFolder") Then
-                My.Computer.FileSystem.DeleteDirectory(GlobalDirectoryName & "TempFolder", FileIO.DeleteDirectoryOption.DeleteAllContents)
+            If My.Computer.FileSystem.DirectoryExists(GlobalDirectoryName & "\TempFolder") Then
+                My.Computer.FileSystem.DeleteDirectory(GlobalDirectoryName & "\TempFolder", FileIO.DeleteDirectoryOption.DeleteAllContents)
             End If
 
         Catch ex As Exception

@@ -74,6 +74,8 @@ Public Class MovieTests
                 batch = File.ReadAllText(Path.Combine(temp, "mencoder2.bat"))
                 Assert.Contains("mencoder mf://@list.txt -mf w=640:h=480:fps=12:type=jpg -ovc lavc -of lavf -lavcopts vcodec=wmv2:trell -oac copy -o ""sky.wmv""", batch)
             End Sub)
+        ' Closing the program removes the TempFolder beside the frames.
+        Assert.False(Directory.Exists(temp))
     End Sub
 
     <Fact>
