@@ -3,8 +3,13 @@ Public Class SettingsTests
     <Fact>
     Public Sub SettingsComeBackAfterARestart()
         Dim folder = Scratch.NewFolder()
+        ' A first start: no user.config yet.
+        For Each config In Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories)
+            File.Delete(config)
+        Next
+        Global.SkyEye.My.MySettings.Default.Reload()
         Ui.Run(Sub()
-                   Dim form = StartUp.OpenMainForm()
+                   Dim form = StartUp.OpenMainForm(keepSettings:=True)
                    form.Fname = Scratch.FrameName(folder)
                    form.OptionTab.SelectedTab = form.TabPage1
                    form.Placeholdertextbox.Text = Path.Combine(folder, "closed.jpg")
@@ -34,6 +39,7 @@ Public Class SettingsTests
                        Assert.Equal("skyeye", form.Username)
                        Assert.Equal("night-sky", form.Password)
                        Assert.Equal("ftp://127.0.0.1:2121/sky.jpg", form.TargetPath)
+                       Assert.Equal("Quicktime", form.MovieFormatComboBox.SelectedItem)
                    Finally
                        form.Close()
                    End Try
