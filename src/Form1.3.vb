@@ -136,7 +136,8 @@ Partial Public Class Form1
             exposureCompleted = False
             If CameraConnected = False Then
                 MessageBox.Show("Check camera connections", "SkyEye Capture", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                DarknessCheckTimer.Stop()
+                ' Ends the run as Stop does.
+                If StopExposure = 1 Then Startbtn_Click(Startbtn, EventArgs.Empty)
                 Exit Sub
             End If
 

@@ -18,7 +18,8 @@ Public Class CameraTests
             Sub(form)
                 form.DaynightCheckbox.Checked = True
                 Assert.Equal("Check camera connections", Ui.AnswerMessageBox(Sub() form.Startbtn.PerformClick()))
-                Assert.False(form.timerExp.Enabled)
+                Assert.Equal("Start", form.Startbtn.Text)
+                Assert.False(form.timerExp.Enabled Or form.ExposureProgressTimer.Enabled Or form.DarknessCheckTimer.Enabled Or form.ExposureTimeDelay.Enabled)
             End Sub)
     End Sub
 
