@@ -39,7 +39,10 @@ Public Class SettingsTests
                        Assert.Equal("skyeye", form.Username)
                        Assert.Equal("night-sky", form.Password)
                        Assert.Equal("ftp://127.0.0.1:2121/sky.jpg", form.TargetPath)
+                       form.OptionTab.SelectedTab = form.TabPage1
+                       Application.DoEvents()
                        Assert.Equal("Quicktime", form.MovieFormatComboBox.SelectedItem)
+                       Assert.Equal("Quicktime", form.MovieFormatComboBox.Text)
                    Finally
                        form.Close()
                    End Try
