@@ -23,14 +23,19 @@ Friend Module FtpHost
         End Get
     End Property
 
+    ''' <summary>A port on 127.0.0.1 where nothing listens.</summary>
+    Friend Function FreePort() As Integer
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        FreePort = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+    End Function
+
     Private Sub Start()
         If server IsNot Nothing Then Exit Sub
         rootFolder = Scratch.NewFolder()
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-        probe.Stop()
-                ' The server is stopped when the tests' process ends and its standard input closes.
+        Dim port = FreePort()
+        ' The server is stopped when the tests' process ends and its standard input closes.
         server = Process.Start(New ProcessStartInfo("/bin/sh", String.Format("-c ""/usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p {0} -w -d {1} -u {2} -P {3} >/dev/null 2>&1 & cat >/dev/null; kill $!""", port, rootFolder, User, Secret)) With {.UseShellExecute = False, .RedirectStandardInput = True, .WorkingDirectory = rootFolder})
         hostAndPort = "127.0.0.1:" & port
         For attempt = 1 To 200

@@ -43,10 +43,7 @@ Public Class FtpTests
 
     <Fact>
     Public Sub ConnectToAPortWhereNoHostAnswersSaysCheckSettings()
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim closedPort = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-        probe.Stop()
+        Dim closedPort = FtpHost.FreePort()
         StartUp.WithMainForm(
             Sub(form)
                 form.OptionTab.SelectedTab = form.TabPage1
