@@ -606,6 +606,11 @@ Partial Public Class Form1
     Private Sub backgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
         If StopExposure = 2 Then Exit Sub
+        If CameraConnected = False Then
+            ' TakeImage refused: ends the run as Stop does.
+            If StopExposure = 1 Then Startbtn_Click(Startbtn, EventArgs.Empty)
+            Exit Sub
+        End If
 
         exposureCompleted = True
 

@@ -14,13 +14,21 @@ Public Class CameraTests
 
     <Fact>
     Public Sub StartWithoutACameraAsksToCheckTheConnections()
-        StartUp.WithMainForm(
-            Sub(form)
-                form.DaynightCheckbox.Checked = True
-                Assert.Equal("Check camera connections", Ui.AnswerMessageBox(Sub() form.Startbtn.PerformClick()))
-                Assert.Equal("Start", form.Startbtn.Text)
-                Assert.False(form.timerExp.Enabled Or form.ExposureProgressTimer.Enabled Or form.DarknessCheckTimer.Enabled Or form.ExposureTimeDelay.Enabled)
-            End Sub)
+        ' Through the camera's timer (StartImage), then through Use Internal Timer (TakeImage on BackgroundWorker1).
+        For Each internalTimer In {False, True}
+            StartUp.WithMainForm(
+                Sub(form)
+                    form.ckbkxExposureMethod.Checked = internalTimer
+                    Assert.Equal("Check camera connections", Ui.AnswerMessageBox(
+                        Sub()
+                            form.Startbtn.PerformClick()
+                            Ui.WaitFor(Function() form.Startbtn.Text = "Start", 10)
+                        End Sub))
+                    Assert.False(form.timerExp.Enabled Or form.ExposureProgressTimer.Enabled Or form.DarknessCheckTimer.Enabled Or form.ExposureTimeDelay.Enabled Or form.BackgroundWorker1.IsBusy)
+                    Assert.True(Scratch.SameColour(Global.SkyEye.My.Resources.Heater_Off, form.X10Toggle.Image))
+                    Assert.Equal("", StartUp.LoggedErrors())
+                End Sub)
+        Next
     End Sub
 
     <Fact>
