@@ -64,6 +64,28 @@ Public Class CameraTests
     End Sub
 
     <Fact>
+    Public Sub UseInternalTimerExposesOnTheWorkerAndSavesEachFrame()
+        Dim folder = Scratch.NewFolder()
+        StartUp.WithMainForm(
+            Sub(form)
+                form.connectBtn.PerformClick()
+                form.Fname = Scratch.FrameName(folder)
+                form.AutoExposureCheckbox.Checked = False
+                form.ExposureNumericUpDown.Value = 2
+                form.DaynightCheckbox.Checked = True
+                form.ckbkxExposureMethod.Checked = True
+                form.Startbtn.PerformClick()
+                Ui.WaitFor(Function() File.Exists(Path.Combine(folder, "sky.jpg")))
+                form.Startbtn.PerformClick()
+                Assert.Equal("24", form.AduValueLabel.Text)
+                Using frame As New Bitmap(Path.Combine(folder, "sky.jpg"))
+                    Assert.Equal(New Size(1392, 1040), frame.Size)
+                End Using
+                Assert.Equal("", StartUp.LoggedErrors())
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SentinelModeCapturesByNightAndIdlesWithThePlaceholderByDay()
         Dim folder = Scratch.NewFolder()
         Dim scene = Scratch.NewFolder()
