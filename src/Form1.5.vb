@@ -283,10 +283,11 @@ Partial Public Class Form1
             Next
             On Error Resume Next
             If fileNameStartsWithNumber = 1 Then
-                ' Every digit is dropped from the name, so "sky2cam.jpg" gives "skycam.jpg". The
-                ' flag marks any digit, not only a leading one. Errors here are skipped by Resume
-                ' Next, which leaves FilenameOnly unchanged.
-                FilenameOnly = numfname.Remove(numfname.IndexOf(".") - 1)
+                ' Every digit is dropped from the name, so "sky2cam.jpg" gives "skycam.jpg", and a
+                ' saved frame "sky 12.jpg" gives "sky.jpg" (TrimEnd drops the space before its
+                ' number). The flag marks any digit, not only a leading one. Errors here are skipped
+                ' by Resume Next, which leaves FilenameOnly unchanged.
+                FilenameOnly = numfname.Remove(numfname.IndexOf(".")).TrimEnd()
             Else
                 If FilenameOnly.LastIndexOf(".") <> 0 Then
                     ' A name with no "." makes LastIndexOf return -1, so Remove throws and control

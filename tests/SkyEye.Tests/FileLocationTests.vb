@@ -9,6 +9,8 @@ Public Class FileLocationTests
                 Ui.AnswerFileDialog(form.sfdImage, Path.Combine(folder, "sky 12.jpg"), Sub() form.ImagePathButton.PerformClick())
                 Assert.Equal(folder & "\sky", form.Fname)
                 Assert.Equal(folder & "\sky.jpg", form.ImagePathTextbox.Text)
+                Ui.AnswerFileDialog(form.sfdImage, Path.Combine(folder, "sky2cam.jpg"), Sub() form.ImagePathButton.PerformClick())
+                Assert.Equal(folder & "\skycam", form.Fname)
             End Sub)
     End Sub
 
