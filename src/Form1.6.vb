@@ -584,10 +584,10 @@ Partial Public Class Form1
                 newbmap.Save((Fname + ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
             End If
 
-            ' Without incrementing, the numbered file is deleted and only the fixed-name
-            ' Fname.jpg is kept.
+            ' Without incrementing, the numbered file is deleted, if there is one, and only the
+            ' fixed-name Fname.jpg is kept.
             If Not IncrementFilesOn And Not DaylightStop Then
-                My.Computer.FileSystem.DeleteFile(Fname + Str(ImageFileCounter) + ".jpg")
+                File.Delete(Fname + Str(ImageFileCounter) + ".jpg")
                 newbmap.Save((Fname + ".jpg").Replace("\", "/"), jpgEncoder, myEncoderParameters)
             End If
 
@@ -599,9 +599,9 @@ Partial Public Class Form1
                 Directory.CreateDirectory(PathDirectory + "\anomalies")
             End If
 
-            ' The numbered frame must exist at this point. Overwrite is on, so a reused
-            ' anomaly number replaces the older copy.
-            File.Copy(PathDirectory + "\" + FilenameOnly + Str(ImageFileCounter) + ".jpg", PathDirectory + "\anomalies\" + "anomaly" + Str(AnomalyFileNumber) + ".jpg", True)
+            ' The frame just saved is copied: the numbered one, or without incrementing the
+            ' fixed-name one. Overwrite is on, so a reused anomaly number replaces the older copy.
+            File.Copy(PathDirectory + "\" + FilenameOnly + If(IncrementFilesOn, Str(ImageFileCounter), "") + ".jpg", PathDirectory + "\anomalies\" + "anomaly" + Str(AnomalyFileNumber) + ".jpg", True)
 
 
             GlobalDirectoryName = PathDirectory

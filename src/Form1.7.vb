@@ -130,8 +130,8 @@ ErrHnd:
                 'create the anomalies folder if it doesn't exist
                 System.IO.Directory.CreateDirectory(Directory & "\anomalies")
             End If
-            'copy Jpg files to anomalies folder
-            File.Copy(Directory & "\" & FilenameOnly & Str(ImageFileCounter) & ".jpg", Directory & "\anomalies\anomaly" & Str(AnomalyFileNumber) & ".jpg", True)
+            'copy Jpg files to anomalies folder (without incrementing, the one fixed-name file)
+            File.Copy(Directory & "\" & FilenameOnly & If(IncrementFilesOn, Str(ImageFileCounter), "") & ".jpg", Directory & "\anomalies\anomaly" & Str(AnomalyFileNumber) & ".jpg", True)
             GlobalDirectoryName = Directory
         Catch ex As Exception
             ErrorMessage = ex.ToString & " Form1 New_AnomalyFound"

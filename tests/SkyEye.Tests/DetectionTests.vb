@@ -51,6 +51,14 @@ Public Class DetectionTests
                     Ui.WaitFor(Function() form.ImageFileCounter >= frame + 2)
                     form.Startbtn.PerformClick()
                     Assert.True(Directory.GetFiles(anomalies).Length >= copied + 2)
+
+                    ' Without file incrementing, each frame is copied from the one file kept.
+                    form.IncrementFilesCheckbox.Checked = False
+                    copied = Directory.GetFiles(anomalies).Length
+                    form.Startbtn.PerformClick()
+                    Ui.WaitFor(Function() Directory.GetFiles(anomalies).Length >= copied + 2, 15)
+                    form.Startbtn.PerformClick()
+                    Assert.Equal("", StartUp.LoggedErrors())
                 End Sub)
         Finally
             Environment.SetEnvironmentVariable("SXDOTNET_SCENE", Nothing)
