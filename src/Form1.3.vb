@@ -795,7 +795,7 @@ skip1:
 
             ' Without the dark frame file no subtraction happens. StopExposure = 2 makes the
             ' completion handlers drop the frame, and Create_Dark_Frames runs instead.
-            If Not My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\gallavex\skyeye_data\DarkFrame10.bmp") Then
+            If Not My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\gallavex\skyeye_data\DarkFrame60.bmp") Then
                 StopExposure = 2
                 Startbtn.Text = "Start"
                 Create_Dark_Frames()
@@ -841,11 +841,12 @@ skip1:
                 ADU_Gross += bmap2_Values(i)
 
                 'Hot pixels in the dark frame are replaced with the previous value
-                If DarkFrame_Values(i) >= 50 Then
+                If DarkFrame_Values(i) >= 50 And i > 0 Then
                     ' A hot byte copies the byte just before it, which is already final. In a gray
                     ' image the whole pixel therefore takes its left neighbour's gray: B takes the
                     ' previous pixel's R, then G and R take that B. At the start of a row the
-                    ' previous byte is the end of the row above.
+                    ' previous byte is the end of the row above; the frame's first byte has none
+                    ' and keeps its own value.
                     DiffFrame_Values(i) = DiffFrame_Values(i - 1)
 
                 Else

@@ -26,6 +26,14 @@ Public Class ImageTests
                     form.AutoExposureCheckbox.Checked = False
                     form.DarkFrameCheckBox.Checked = True
                     form.ExposureNumericUpDown.Value = 5
+                    ' Without DarkFrame60, the frame it loads, Create Dark Frames is asked for (no camera here).
+                    Dim dark60 = Path.Combine(StartUp.DataFolder, "DarkFrame60.bmp")
+                    Dim kept = File.ReadAllBytes(dark60)
+                    File.Delete(dark60)
+                    form.bmap = gradient()
+                    Assert.Equal("  Check camera connection.", Ui.AnswerMessageBox(Sub() form.Process_Image()))
+                    File.WriteAllBytes(dark60, kept)
+
                     form.bmap = gradient()
                     form.Process_Image()
 
