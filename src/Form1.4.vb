@@ -517,8 +517,9 @@ Partial Public Class Form1
                 ImageReady = True
 
 
-                'Stop Exposure timer
+                'Stop Exposure timer, and the delay before the run's next exposure
                 DarknessCheckTimer.Stop()
+                ExposureTimeDelay.Enabled = False
 
                 'Timers for labels
                 TakeDarkLabelTimer.Enabled = True
@@ -539,6 +540,10 @@ Partial Public Class Form1
                     'Turn on image acquisition timer
                     ExposureProgressTimer.Start()
                     If ckbkxExposureMethod.Checked = True Then
+                        ' CancelAsync above only asks: an exposure still under way is waited out first.
+                        While BackgroundWorker1.IsBusy
+                            System.Windows.Forms.Application.DoEvents()
+                        End While
                         BackgroundWorker1.RunWorkerAsync()
                     Else
                         StartImage()
