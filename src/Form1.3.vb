@@ -363,6 +363,7 @@ Partial Public Class Form1
 
                     bmap = bmap24
                     g2.Dispose()
+                    bmap2.Dispose()
                     ImageReady = True
                     b.Dispose()
                     ' Cleared only after a successful draw, so later DoWork calls do nothing until
@@ -592,6 +593,8 @@ Partial Public Class Form1
 
             bmap = bsingle
             g.Dispose()
+            bcolor.Dispose()
+            b.Dispose()
             ImageReady = True
 
 
@@ -1106,6 +1109,8 @@ skip1:
             ' apply the color matrix while drawing
             imgAttrib.SetColorMatrix(colorMatrix)
             g.DrawImage(original, rect, 0, 0, bound, boundHeight, GraphicsUnit.Pixel, imgAttrib)
+            g.Dispose()
+            imgAttrib.Dispose()
 
 
             ' return

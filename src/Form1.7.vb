@@ -203,6 +203,7 @@ ErrHnd:
         End Using
 
         Dim col As Color = bmp.GetPixel(0, 0)
+        bmp.Dispose()
         ' Averages R, G and B into one 0–255 grey level. The caller parses the returned string
         ' back to a Double, so this must stay numeric text.
         Intensity = Round((Round(col.R) + Round(col.G) + Round(col.B)) / 3)
@@ -450,6 +451,8 @@ ErrHnd:
                 g.DrawString(Image_Start_Time, textFont, textBrush, TimePoint)
 
             End Using
+            textFont.Dispose()
+            textBrush.Dispose()
 
         Catch ex As Exception
             ErrorMessage = ex.ToString & " Form1 TextOnImage"
