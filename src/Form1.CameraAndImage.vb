@@ -455,7 +455,7 @@ Partial Public Class Form1
         ' Camera image pack
 
         Dim pixelBuffer16bit() As Int16
-        Dim cameraExpose As SxSdkDll.sxExposurePack
+        Dim cameraExpose As sxExposurePack
         Dim b As Bitmap
         Dim bcolor As Bitmap
         Dim bsingle As Bitmap
@@ -488,7 +488,7 @@ Partial Public Class Form1
 
 
             ' Set type of exposure
-            cameraExpose = New SxSdkDll.sxExposurePack()
+            cameraExpose = New sxExposurePack()
             cameraExpose.camHandle = camHandles(selectedCamera)
             cameraExpose.flags = 3		' We want both fields read
             cameraExpose.useGuider = False
@@ -523,7 +523,7 @@ Partial Public Class Form1
             cameraExpose.exposureTime = CameraShutterTime
 
             ' Perform imaging function by starting exposure and reading out image
-            Result = SxSdkDll.sxImage.makeImage(cameraExpose, pixelBuffer16bit)
+            Result = sxImage.makeImage(cameraExpose, pixelBuffer16bit)
 
             b = New Bitmap(cameraInfo(selectedCamera).imageWidth / binMultiplier, cameraInfo(selectedCamera).imageHeight / binMultiplier, PixelFormat.Format8bppIndexed)
 

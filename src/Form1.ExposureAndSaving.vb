@@ -1,4 +1,4 @@
-Imports SxSdk
+Imports SxDotNet
 Imports System.IO
 Imports ActiveHomeScriptLib
 Imports System.Drawing.Drawing2D
