@@ -746,7 +746,7 @@ Partial Public Class Form1
         Connect_To_Server()
         ' HostConnected is set at once, before Test_WebHost runs from the label timer 500 ms
         ' later.
-        If t = 1 Then
+        If WebHostToggle = 1 Then
             HostConnected = True
             OpenFtpDialog()
         End If
@@ -766,10 +766,10 @@ Partial Public Class Form1
 
 
             'Connect to ftp server
-            t = t + 1 '//variable to connect and disconnect
-            If t > 2 Then t = 1
+            WebHostToggle = WebHostToggle + 1 '//variable to connect and disconnect
+            If WebHostToggle > 2 Then WebHostToggle = 1
 
-            If t = 1 Then 'connect to internet
+            If WebHostToggle = 1 Then 'connect to internet
                 WebserverResponseLabel.Text = "Connecting to host..."
                 WebserverLabelTimer.Interval = 500
                 WebserverLabelTimer.Enabled = True
@@ -782,7 +782,7 @@ Partial Public Class Form1
             End If
 
             'Disconnect from internet
-            If t = 2 Then
+            If WebHostToggle = 2 Then
                 HostConnected = False
                 WebserverResponseLabel.ForeColor = Color.Blue
                 WebServerStatusLabel.ForeColor = Color.Blue

@@ -59,14 +59,14 @@ Partial Public Class Form1
 
     Sub WebHostError()
 
-        ' This runs only while t is 1, and then sets it to 2. A second failure in a row leaves the
-        ' labels and button alone unless t is set back to 1.
-        If HostConnected = False And t = 1 Then
+        ' This runs only while WebHostToggle is 1, and then sets it to 2. A second failure in a row leaves the
+        ' labels and button alone unless WebHostToggle is set back to 1.
+        If HostConnected = False And WebHostToggle = 1 Then
             WebserverResponseLabel.ForeColor = Color.Blue
             WebServerStatusLabel.ForeColor = Color.Blue
             WebserverResponseLabel.Text = "Check settings"
             WebServerStatusLabel.Text = "Not Connected"
-            t = 2
+            WebHostToggle = 2
             WebHostTestbtn.Text = "Connect"
         End If
 
@@ -339,11 +339,11 @@ Partial Public Class Form1
     End Sub
 
     Sub FullScreenButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FullScreenButton.Click
-        z += 1
-        If z > 2 Then
-            z = 1
+        ZoomToggle += 1
+        If ZoomToggle > 2 Then
+            ZoomToggle = 1
         End If
-        If z = 2 Then
+        If ZoomToggle = 2 Then
             Form3.Visible = False
             FullScreenButton.Text = "Zoom"
         Else

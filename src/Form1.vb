@@ -269,7 +269,7 @@ Partial Public Class Form1
     Public q As Integer
     Public r As Integer
     Public StopExposure As Integer
-    Public t As Integer
+    Public WebHostToggle As Integer
     Public u As Integer
     Public FilenameOnly As String
     Public SentinelOn As Integer
@@ -286,7 +286,7 @@ Partial Public Class Form1
     Public DarkBitmap As Bitmap
     Public PlaceHolderReady As Boolean
     Public DaylightStop As Boolean
-    Public z As Integer
+    Public ZoomToggle As Integer
     Public Noise_Reduction_On As Integer
     Public Bin As Integer
     Public LogoBmap As Bitmap
