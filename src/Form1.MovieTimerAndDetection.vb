@@ -106,28 +106,28 @@ Partial Public Class Form1
             Countdown += 1
             ' Ticks left in the interval. Five minutes is 300, so after 100 ticks 200 remain
             ' and show as "less than 3 minutes".
-            formattedstring = ProcessInterval * 60 - Countdown
+            SecondsLeft = ProcessInterval * 60 - Countdown
             If CountdownReady Then
                 MovieStatusLabel.Font = DefaultFont
                 MovieStatusLabel.ForeColor = Color.Blue
                 ' Cleared on each countdown tick, which lets IntervalMovieUpload update the
                 ' target path.
                 DetectionRunning = False
-                If formattedstring / 60 > 1 Then
-                    MovieStatusLabel.Text = "Next movie in less than " + CStr(Math.Round(formattedstring / 60)) + " minutes" + TickMarkDot
+                If SecondsLeft / 60 > 1 Then
+                    MovieStatusLabel.Text = "Next movie in less than " + CStr(Math.Round(SecondsLeft / 60)) + " minutes" + TickMarkDot
                 End If
                 ' Later checks overwrite earlier text: from 60 to 89 left, it reads "about a
                 ' minute". At 90, the value rounds to 2 and reads "less than 2 minutes".
-                If Math.Round(formattedstring / 60) = 1 Then
+                If Math.Round(SecondsLeft / 60) = 1 Then
                     MovieStatusLabel.Text = "Next movie in about a minute" + TickMarkDot
                 End If
-                If formattedstring / 60 < 1 Then
-                    MovieStatusLabel.Text = "Next movie in " + formattedstring + " seconds" + TickMarkDot
+                If SecondsLeft / 60 < 1 Then
+                    MovieStatusLabel.Text = "Next movie in " + SecondsLeft + " seconds" + TickMarkDot
                 End If
 
                 ' Setting CountdownReady to False stops this block until IntervalMovieUpload
                 ' sets it again.
-                If formattedstring / 60 <= 0 Then
+                If SecondsLeft / 60 <= 0 Then
 
                     Savedpath = oldSavedPath
                     CountdownReady = False

@@ -244,8 +244,8 @@ Partial Public Class Form1
 
 
     Sub Open_sfd_dialog()
-        Dim fileNameStartsWithNumber As Integer
-        Dim numfname As String
+        Dim fileNameHasDigit As Integer
+        Dim nameWithoutDigits As String
         If My.Settings.fname_ = "" Then
             sfdImage.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\gallavex\skyeye_data"
         Else
@@ -271,23 +271,22 @@ Partial Public Class Form1
             FilenameOnly = Path.GetFileName(Fname)
             Dim inputText As String
             inputText = FilenameOnly
-            Dim test1 As String
-            numfname = ""
+            Dim character As String
+            nameWithoutDigits = ""
             For i As Integer = 0 To inputText.Length - 1
-                test1 = inputText.Substring(i, 1)
-                If IsNumeric(test1) Then
-                    test1 = ""
-                    fileNameStartsWithNumber = 1
+                character = inputText.Substring(i, 1)
+                If IsNumeric(character) Then
+                    character = ""
+                    fileNameHasDigit = 1
                 End If
-                numfname = numfname & test1
+                nameWithoutDigits = nameWithoutDigits & character
             Next
             On Error Resume Next
-            If fileNameStartsWithNumber = 1 Then
+            If fileNameHasDigit = 1 Then
                 ' Every digit is dropped from the name, so "sky2cam.jpg" gives "skycam.jpg", and a
                 ' saved frame "sky 12.jpg" gives "sky.jpg" (TrimEnd drops the space before its
-                ' number). The flag marks any digit, not only a leading one. Errors here are skipped
-                ' by Resume Next, which leaves FilenameOnly unchanged.
-                FilenameOnly = numfname.Remove(numfname.IndexOf(".")).TrimEnd()
+                ' number). Errors here are skipped by Resume Next, which leaves FilenameOnly unchanged.
+                FilenameOnly = nameWithoutDigits.Remove(nameWithoutDigits.IndexOf(".")).TrimEnd()
             Else
                 If FilenameOnly.LastIndexOf(".") <> 0 Then
                     ' A name with no "." makes LastIndexOf return -1, so Remove throws and control
@@ -295,7 +294,7 @@ Partial Public Class Form1
                     On Error GoTo 50
                     FilenameOnly = FilenameOnly.Remove(FilenameOnly.LastIndexOf("."))
                 End If
-                fileNameStartsWithNumber = 0
+                fileNameHasDigit = 0
             End If
 
             ' GetDirectoryName of a drive root already ends in "\", so this avoids a doubled

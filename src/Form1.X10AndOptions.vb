@@ -122,17 +122,17 @@ ErrHnd:
             MainPreviewWindow.Image = newbmap
             Form3.Full_screen_Picture_Box.Image = newbmap
 
-            Dim Directory As String
-            Directory = Path.GetDirectoryName(PathString)
+            Dim PathDirectory As String
+            PathDirectory = Path.GetDirectoryName(PathString)
             AnomalyFileNumber += 1
 
-            If System.IO.Directory.Exists(Directory & "\anomalies") = False Then
+            If System.IO.Directory.Exists(PathDirectory & "\anomalies") = False Then
                 'create the anomalies folder if it doesn't exist
-                System.IO.Directory.CreateDirectory(Directory & "\anomalies")
+                System.IO.Directory.CreateDirectory(PathDirectory & "\anomalies")
             End If
             'copy Jpg files to anomalies folder (without incrementing, the one fixed-name file)
-            File.Copy(Directory & "\" & FilenameOnly & If(IncrementFilesOn, Str(ImageFileCounter), "") & ".jpg", Directory & "\anomalies\anomaly" & Str(AnomalyFileNumber) & ".jpg", True)
-            GlobalDirectoryName = Directory
+            File.Copy(PathDirectory & "\" & FilenameOnly & If(IncrementFilesOn, Str(ImageFileCounter), "") & ".jpg", PathDirectory & "\anomalies\anomaly" & Str(AnomalyFileNumber) & ".jpg", True)
+            GlobalDirectoryName = PathDirectory
         Catch ex As Exception
             ErrorMessage = ex.ToString & " Form1 New_AnomalyFound"
             WriteErrorMessage()
@@ -632,7 +632,7 @@ ErrHnd:
 
 #End Region
 
-    Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs) Handles TrackbarStretch.Scroll
+    Private Sub TrackbarStretch_Scroll(sender As Object, e As EventArgs) Handles TrackbarStretch.Scroll
         Tracklbl.Text = TrackbarStretch.Value
     End Sub
 

@@ -327,7 +327,7 @@ Partial Public Class Form1
     Public MovieNamePath As String
     Public Countdown As Integer
     Public CountdownReady As Boolean
-    Public formattedstring As String
+    Public SecondsLeft As String
     Public binMultiplier As Integer
     ''' <summary>
     ''' Bitmap holds unmanaged GDI+ memory that Dispose frees at once, while the garbage collector
