@@ -163,23 +163,16 @@ Partial Public Class Form1
 
     Public Sub getImage(ByVal expTime As Integer)
 
-        Dim startTime As Integer
-
-        ' TickCount And Integer.MaxValue clears the sign bit, so the stored count is never
-        ' negative.
         Try
 
             ' Flag that image readout started (i.e., can no longer abort or do something else)
             readactive = True
 
-            ' Determine when image readout started
-            startTime = Environment.TickCount And Integer.MaxValue
-
 
             ' Zero means the exposure already ran on the camera's own timer (see timerExp_Tick),
             ' so only readout is done. Any other value makes makeImage expose and read out in one
             ' call.
-            If (expTime = 0) Then
+            If expTime = 0 Then
 
                 ' Perform image readout (e.g., do not re-expose camera to further collect photons)
                 Result = sxImage.readImage(cameraImageData(selectedCamera), pixelBuffer)
@@ -191,12 +184,6 @@ Partial Public Class Form1
 
             End If
 
-            ' Calculate readout time of image
-            startTime = (Environment.TickCount And Integer.MaxValue) - startTime
-
-            ' If positive, calculate real readout time (e.g., subtract off exposure time)
-            startTime -= expTime
-
             ' Flag that image readout has been completed (i.e., can abort or do something else)
             readactive = False
 
@@ -204,7 +191,7 @@ Partial Public Class Form1
             imageflag = True
 
             ' Start the BackGroundWorker Task if not already started
-            If ((Me.BackgroundWorker4.IsBusy) = False) Then Me.BackgroundWorker4.RunWorkerAsync()
+            If Not Me.BackgroundWorker4.IsBusy Then Me.BackgroundWorker4.RunWorkerAsync()
 
         Catch ex As Exception
 
@@ -316,9 +303,7 @@ Partial Public Class Form1
                     ' set size of array and loop
                     ReDim Byte_buffer(NumBytes - 1)
 
-                    Dim STEP1 As Integer = 0
                     Dim Array_STEP As Integer = 0
-                    Dim count1 As Integer = 0
 
 
                     ' One running index serves both pixelBuffer and Byte_buffer, so rows are

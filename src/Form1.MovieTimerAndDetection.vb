@@ -269,7 +269,7 @@ Partial Public Class Form1
 
                         End If
 
-                        DetectionFrameNumber.Text = (Filenumber)
+                        DetectionFrameNumber.Text = Filenumber
 
                         TempTime = File.GetLastWriteTime(PathString)
                         ' Depends on the culture's text form of the date containing "/" and a
@@ -382,10 +382,6 @@ Partial Public Class Form1
             rgbValuesdiff(diagcounter) = rgbValues1(diagcounter)
             rgbValuesdiff(diagcounter + 1) = rgbValues1(diagcounter)
             rgbValuesdiff(diagcounter + 2) = rgbValues1(diagcounter)
-
-            If AnomalySensitivityValueLabel.Text = "All" Then
-
-            End If
 
             'below is the algorithm to detect pixel change
 
@@ -670,7 +666,7 @@ Partial Public Class Form1
 
 
                 If pixel_x > Round(bmpData.Stride / 3) Then
-                    pixel_x = Round((pixel_x - Round(bmpData.Stride / 3)))
+                    pixel_x = Round(pixel_x - Round(bmpData.Stride / 3))
                 End If
 
 

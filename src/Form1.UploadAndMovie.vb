@@ -117,7 +117,7 @@ Partial Public Class Form1
                 StartWorker()
             End If
         Catch ex As Exception
-            ErrorMessage = ex.Message.ToString
+            ErrorMessage = ex.Message
             WriteErrorMessage()
         End Try
     End Sub
@@ -151,7 +151,7 @@ Partial Public Class Form1
             ' retry opens a fresh one.
             ftpRequest.KeepAlive = False
             ' Copy the contents of the file to the request stream.
-            Dim fileContents() As Byte = File.ReadAllBytes((UploadFile))
+            Dim fileContents() As Byte = File.ReadAllBytes(UploadFile)
 
             Dim fileStream As Stream
             BackgroundWorker2.ReportProgress(40)
@@ -269,12 +269,10 @@ Partial Public Class Form1
             End If
             Dim DirectoryName As String = Path.GetDirectoryName(Fname)
             FilenameOnly = Path.GetFileName(Fname)
-            Dim inputText As String
-            inputText = FilenameOnly
             Dim character As String
             nameWithoutDigits = ""
-            For i As Integer = 0 To inputText.Length - 1
-                character = inputText.Substring(i, 1)
+            For i As Integer = 0 To FilenameOnly.Length - 1
+                character = FilenameOnly.Substring(i, 1)
                 If IsNumeric(character) Then
                     character = ""
                     fileNameHasDigit = 1
@@ -481,8 +479,7 @@ Partial Public Class Form1
                 'Sort files by modification date, newest first, and skip the ones already taken
                 Dim files = New List(Of FileInfo)()
 
-                Dim folderPath As String = Savedpath
-                files.AddRange(New DirectoryInfo(folderPath).GetFiles("*.jpg"))
+                files.AddRange(New DirectoryInfo(Savedpath).GetFiles("*.jpg"))
                 Dim myFiles = From jpg In files _
                       Order By jpg.LastWriteTime Descending Skip Filecounter
                 Dim myList As List(Of FileInfo) = myFiles.ToList()
