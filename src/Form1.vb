@@ -23,10 +23,6 @@ Partial Public Class Form1
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' WithEvents lets Handles clauses bind to these controls. Assigning a different object to one
-    ''' of these fields moves its handlers onto the new object and detaches them from the old one.
-    ''' </summary>
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
@@ -51,20 +47,10 @@ Partial Public Class Form1
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents IncrementFilesCheckbox As System.Windows.Forms.CheckBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' NumericUpDown.Value is a Decimal, and setting it outside Minimum to Maximum throws
-    ''' ArgumentOutOfRangeException. Values loaded from settings must be clamped first. This applies
-    ''' to every NumericUpDown field here.
-    ''' </summary>
     Friend WithEvents ExposureNumericUpDown As System.Windows.Forms.NumericUpDown
     Friend WithEvents PlaceholderDialog As System.Windows.Forms.OpenFileDialog
     Friend WithEvents AduValueLabel As System.Windows.Forms.Label
     Friend WithEvents Label14 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' Windows Forms timers raise Tick on the UI thread, so a slow Tick handler freezes the form
-    ''' until it returns. A Tick is never delivered while an earlier handler on that thread is still
-    ''' running. This applies to every System.Windows.Forms.Timer field here.
-    ''' </summary>
     Friend WithEvents DarknessCheckTimer As System.Windows.Forms.Timer
     Friend WithEvents CameraStatusLabel As System.Windows.Forms.Label
     Friend WithEvents Label15 As System.Windows.Forms.Label
@@ -129,12 +115,6 @@ Partial Public Class Form1
     Friend WithEvents TimerUploadRetry As System.Windows.Forms.Timer
     Friend WithEvents DarkFrameCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents Label31 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' The DoWork handler runs on a thread-pool thread, so controls may only be touched there
-    ''' through Invoke. ProgressChanged and RunWorkerCompleted come back on the UI thread when the
-    ''' worker was started from it. Calling RunWorkerAsync while IsBusy is True throws
-    ''' InvalidOperationException. The same rules hold for BackgroundWorker2 to BackgroundWorker5.
-    ''' </summary>
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents DarkLabelTimer As System.Windows.Forms.Timer
     Friend WithEvents Label32 As System.Windows.Forms.Label
@@ -157,10 +137,6 @@ Partial Public Class Form1
     Friend WithEvents Label38 As System.Windows.Forms.Label
     Friend WithEvents Label39 As System.Windows.Forms.Label
     Friend WithEvents Label40 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' Setting TrackBar.Value outside Minimum to Maximum throws ArgumentOutOfRangeException. The
-    ''' same holds for AutoExposureTrackBar, TrackbarStretch, TBarContrast and TBarBrightness.
-    ''' </summary>
     Friend WithEvents SensitivityTrackbar As System.Windows.Forms.TrackBar
     Friend WithEvents Label41 As System.Windows.Forms.Label
     Friend WithEvents Detection_Button As System.Windows.Forms.Button
@@ -247,19 +223,11 @@ Partial Public Class Form1
 
     'Global Variables Start--------------------------------------------------------------------------------------------------------------- 
     Public bmap As System.Drawing.Bitmap
-    ''' <summary>
-    ''' Until assigned, Boolean fields here are False, numeric fields are 0, and String, array and
-    ''' object fields are Nothing.
-    ''' </summary>
     Public CameraConnected As Boolean
     Public Fname As String
     Public Filecounter As Integer 'This global counter is used to assign a filename to the image based upon the current count of files in the main image directory. This can be reset by the bang button in the event that someone removes or deletes the files.
     Public PlaceholderImage As String
     Public ADU_Average As Integer
-    ''' <summary>
-    ''' Integer tops out at 2,147,483,647. One more increment throws OverflowException under VB's
-    ''' default overflow checking. The same holds for the other Integer counters here.
-    ''' </summary>
     Public ExposureCount As Integer
     Public DarkEnough As Boolean
     Public HostName As String
@@ -294,19 +262,10 @@ Partial Public Class Form1
     Public labelcounter As Integer
     Public TempExposureInterval As Integer
     Public BinningOn As Integer
-    ''' <summary>
-    ''' UInteger cannot go below zero. A subtraction that would produce a negative value throws
-    ''' OverflowException under VB's default overflow checking, and wraps to a very large value when
-    ''' checking is off. The same applies to ExposureUpDown, timerValue and exposureTime.
-    ''' </summary>
     Public CameraShutterTime As UInteger
     Public TempBmap As Bitmap
     Public ExposureUpDown As UInteger
     Public brightnessFlag As Boolean
-    ''' <summary>
-    ''' Point is a structure. Setting X or Y on this field changes it in place, but setting them on
-    ''' a copy taken from it leaves the field unchanged.
-    ''' </summary>
     Public PictureLocation As Point
     Public Magnitude As Double
     Public Result As Integer
@@ -329,12 +288,6 @@ Partial Public Class Form1
     Public CountdownReady As Boolean
     Public SecondsLeft As String
     Public binMultiplier As Integer
-    ''' <summary>
-    ''' Bitmap holds unmanaged GDI+ memory that Dispose frees at once, while the garbage collector
-    ''' frees it only at some later time. Overwriting this field or prev_bmap, DarkBitmap, TempBmap,
-    ''' newbmap, LogoBmap or AnomalyDisplayBitmap leaves the old image alive until it is disposed or
-    ''' collected.
-    ''' </summary>
     Public current_bmap As Bitmap
     Public prev_bmap As Bitmap
     Public PathString As String
@@ -370,22 +323,10 @@ Partial Public Class Form1
     Public TempTime As String
     Public AnomalyMovieMade As Boolean
     Public FirstRun As Boolean
-    ''' <summary>
-    ''' Long is 64-bit in VB.NET, so anything passed or returned through this field as a 32-bit
-    ''' value needs an explicit conversion.
-    ''' </summary>
     Public lngreturn As Long
     Public TempCode As String
     Public X10Click As Integer          'Click counter for the AH X10 toggle. 
-    ''' <summary>
-    ''' Without an As clause this field is typed Object, which compiles only with Option Strict Off.
-    ''' Dim at class level makes it Private to Form1.
-    ''' </summary>
     Dim ActiveHomeTraffic
-    ''' <summary>
-    ''' Dim at class level makes this and ReturnedCode Private to Form1, unlike the Public fields
-    ''' around them.
-    ''' </summary>
     Dim AHEvents As String
     Dim ReturnedCode As String
     Public GammaValueChanged As Boolean
@@ -400,10 +341,6 @@ Partial Public Class Form1
     Public Image_Start_Time As String
     Public Start_Exposure_Value As Integer
     Public AutoExposureDelta As Integer
-    ''' <summary>
-    ''' The As clause applies to both names, so ADUIncreasing and ADUDecreasing are both Boolean and
-    ''' both start False.
-    ''' </summary>
     Public ADUIncreasing, ADUDecreasing As Boolean
     Public Image_Start_Date As String
     Public FrameNumberString As String
@@ -415,19 +352,12 @@ Partial Public Class Form1
     Public IncrementFilesOn As Boolean
     Public MovieOn As Boolean
     Public AnomalyMovieOn As Boolean
-    ''' <summary>
-    ''' Shared gives one value for all Form1 instances, and it can be read without a Form1
-    ''' reference. Any thread that reads this and ftpPath sees the same storage.
-    ''' </summary>
     Public Shared UploadFile As String
     Public Shared ftpPath As String
     Public exposureCompleted As Boolean 'please view these two variables in imagesequence. 
     Public BrightnessMouseDown As Boolean
     Public retrycounter As Integer
     Public UploadSuccess As Boolean = True 'set False by a failed upload, back to True once its status is shown
-    ''' <summary>
-    ''' Because this is Shared, a second Form1 instance would read and reset the same flag.
-    ''' </summary>
     Public Shared anomalyMovieCompleted As Boolean 'prevent the movie from being incremented twice. 
 
     ' Global variables End ----------------------------------------------------------------------------------------------------------- 
