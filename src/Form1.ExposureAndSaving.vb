@@ -756,8 +756,8 @@ Partial Public Class Form1
     Public Sub Connect_To_Server()
         Try
 
-            ' The check uses the stored HostName and Username, not the text boxes. Those are
-            ' copied in only on the connect step below.
+            ' The check uses the stored HostName and Username, which the text boxes' TextChanged
+            ' handlers keep in step with what is typed.
             If HostName = "" Or Username = "" Then
                 MessageBox.Show("  Please enter server host credentials and click ""Connect"".", "SkyEye Capture", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 DarknessCheckTimer.Stop()
