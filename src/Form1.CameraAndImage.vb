@@ -547,7 +547,7 @@ Partial Public Class Form1
                     If pixelBuffer16bit(STEP1) < 1 Then
                         ' Any value below 1 becomes 32767, which the shift below maps to 255, so
                         ' such pixels show as full white.
-                        pixelBuffer16bit(STEP1) = 32767
+                        pixelBuffer16bit(STEP1) = Int16.MaxValue
                     End If
                     ' Shifting right by 7 maps 0..32767 onto 0..255; for example 12800 >> 7 = 100.
                     Byte_buffer(STEP1) = pixelBuffer16bit(STEP1) >> 7

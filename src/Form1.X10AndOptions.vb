@@ -312,7 +312,7 @@ ErrHnd:
             Save_MySettings()
             ms.Dispose()
             DarkProcessLabel.Visible = True
-            DarkProcessLabel.Text = Chr(13) & Chr(13) & "               Please wait while the camera shuts down..."
+            DarkProcessLabel.Text = vbCr & vbCr & "               Please wait while the camera shuts down..."
             OptionTab.SelectedIndex = 0
             ' Lets the wait message paint before the blocking shutdown steps run.
             Application.DoEvents()
