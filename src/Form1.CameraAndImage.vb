@@ -370,9 +370,9 @@ Partial Public Class Form1
 
     Private Sub BackgroundWorker4_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker4.RunWorkerCompleted
 
-        ' StopExposure = 2 drops the result entirely; Dark_Frame_Subtract sets it when no dark
-        ' frame file exists.
-        If StopExposure = 2 Then Exit Sub
+        ' StopExposure = 2 drops the result entirely, except while dark frames are being taken;
+        ' Dark_Frame_Subtract sets it when no dark frame file exists.
+        If StopExposure = 2 And TakeDarkRoutine = False Then Exit Sub
 
         exposureCompleted = True
 
@@ -593,7 +593,7 @@ Partial Public Class Form1
 
     Private Sub backgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
-        If StopExposure = 2 Then Exit Sub
+        If StopExposure = 2 And TakeDarkRoutine = False Then Exit Sub
         If CameraConnected = False Then
             ' TakeImage refused: ends the run as Stop does.
             If StopExposure = 1 Then Startbtn_Click(Startbtn, EventArgs.Empty)
